@@ -1,0 +1,602 @@
+Imports System.Globalization
+Imports System.IO
+Imports System.IO.Ports
+Imports System.Windows.Forms.DataVisualization.Charting
+Imports System.Security.Permissions
+Imports System.Net.Mail
+
+
+Partial Public Class MeteoWatcherIII
+    Inherits System.Windows.Forms.Form
+
+    '' CONFIGURACION
+    Private Sub GuardarConfig_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnGuardarConfig.Click
+        ' The whole save runs in one click: port check, sensor thresholds sent as commands, then
+        ' INI and logging settings. A port change ends the process before any later step.
+        Dim ini As IniFile = New IniFile(CfgPath)
+
+        Dim newport As Integer
+
+        Dim val As String
+        Dim oldport As Integer
+
+        If ini.ReadValue("ComPort", "ComPort") <> "" Then
+            oldport = CType(ini.ReadValue("ComPort", "ComPort"), Integer)
+        Else
+            ' With no ComPort key stored, COM1 is taken as the current port.
+            oldport = 1
+        End If
+        ' The combo index is zero-based and port numbers start at 1, so index 0 means COM1.
+        newport = cbxCOM.SelectedIndex + 1
+        ' The port must be present right now. Otherwise the combo is put back to the stored port
+        ' and nothing else is saved.
+        If Not existeportcom(newport) Then
+            MsgBox("El puerto COM" & CType(newport, String) & " no existe")
+            If Log Then Traza.WriteLine(CType(DateTime.Now, String) & ": El puerto COM" & CType(newport, String) & " no existe")
+            cbxCOM.SelectedIndex = oldport - 1
+            Exit Sub
+        Else
+            ' End terminates the application at once. Nothing after it in this handler runs, so
+            ' other edits on the form are lost unless saved again after restarting.
+            If oldport <> newport Then
+                ini.WriteValue("ComPort", "ComPort", CType(newport, String))
+                MsgBox("Ha cambiado el puerto de comunicaciones. Es necesario reininiar Meteo Watcher")
+                End
+            End If
+        End If
+
+        ' Configuramos humedad
+        If CType(config.humedad, Decimal) <> udHumedad.Value Then
+            ' Each threshold is sent only when it differs from the value held in config. Unchanged
+            ' fields send no command.
+            ejecuta_comando("sh" & CType(udHumedad.Value, String) & "x")
+        End If
+
+        ' Configuramos rocio
+        If config.dif_rocio <> udRocio.Value Then
+            val = CType(udRocio.Value, String)
+            ejecuta_comando("sr" & val & "x")
+        End If
+
+        ' Configuramos lluvia
+        If CType(config.lluvia, Decimal) <> udLluvia.Value Then
+            ejecuta_comando("sa" & CType(udLluvia.Value, String) & "x")
+        End If
+
+        ' Configuramos luz
+        If config.luz <> udLuz.Value Then
+            ejecuta_comando("sl" & CType(udLuz.Value, String) & "x")
+        End If
+
+        ' Configuramos cielo
+        If config.cielo <> udNubes.Value Then
+            val = CType(udNubes.Value, String)
+            ejecuta_comando("sc" & val & "x")
+        End If
+
+        ' Configuramos viento
+        ' Cálculo de nuds
+
+        Dim nuds As Single = CType(Math.Round(CDbl(udViento.Value * udTicks.Value) / (2 * Math.PI * CDbl(udRadio.Value / 1000) * 3600 / 1000 * CDbl(udFactor.Value)), 2), Single)
+        ' Worked example: viento 20, ticks 1, radio 50, factor 1 gives 20 / (2π · 0.05 · 3.6 · 1)
+        ' = 20 / 1.131 = 17.68. The /1000 on the radius and the 3600/1000 turn millimetres and
+        ' hours into metres and seconds. A zero radius or factor divides by zero as Double, giving
+        ' an infinite value rather than an exception.
+        If config.viento <> udViento.Value Then
+            ejecuta_comando("sg" & CType(nuds, String) & "x")
+        End If
+
+        ' Configuramos el calentador
+        If config.s_calentador <> chkCalentador.Checked Then
+            ' In VB a True Boolean converts to -1, so a checked box sends "ae-1x" and an unchecked
+            ' one "ae0x".
+            ejecuta_comando("ae" & CType(chkCalentador.Checked, Integer) & "x")
+        End If
+
+        If CType(config.infcalentador, Decimal) <> udInfCalentador.Value Then
+            ' Decimal to Single to Integer rounds half to even, so 2.5 is sent as 2 and 3.5 as 4.
+            ejecuta_comando("se" & CType(CType(udInfCalentador.Value, Single), Integer) & "x")
+        End If
+
+        ' El supinferior del calentador debe ser 100
+        If config.supcalentador <> 100 Then
+            ejecuta_comando("sf" & CType(100, String) & "x")
+        End If
+
+        ' Capacidad 20 litros por m2 (10 m3)
+        If config.maxlluvia <> 20 Then
+            ejecuta_comando("sk" & CType(20, String) & "x")
+        End If
+
+        ' Configuramos luz
+        If CType(config.cluz, Decimal) <> udCalibreLDR.Value Then
+            ejecuta_comando("sb" & CType(udCalibreLDR.Value, String) & "x")
+        End If
+
+        '' Guardando configuración resto
+        ' Tema Anemometro
+        ini.WriteValue("Anemometro", "Ticks", CType(udTicks.Value, String))
+        ini.WriteValue("Anemometro", "Radio", CType(udRadio.Value, String))
+        ini.WriteValue("Anemometro", "Factor", CType(udFactor.Value, String))
+
+        ' Tema Calentador
+        ini.WriteValue("Calentador", "Porcentaje", CType(udInfCalentador.Value, String))
+
+        ' Tema Traza
+        If chkTraza.Checked Then
+            ini.WriteValue("Traza", "Traza", CType(True, String))
+            If Traza Is Nothing Then
+                LogName = String.Format("{0}\MeteoWatcherIII-{1}.log", Path, FechaHora)
+                ' The log is opened in append mode, so reopening it adds to the same file.
+                ' AutoFlush keeps lines on disk even when the process ends through End.
+                Traza = New StreamWriter(New FileStream(LogName, FileMode.Append, FileAccess.Write))
+                Traza.AutoFlush = True
+            End If
+            Log = True
+        Else
+            ini.WriteValue("Traza", "Traza", CType(False, String))
+            If Not Traza Is Nothing Then
+                Traza.Close()
+                Traza = Nothing
+            End If
+            Log = False
+        End If
+
+        If chkCSV.Checked Then
+            ini.WriteValue("Traza", "CSV", CType(True, String))
+            If csv Is Nothing Then
+                CsvName = String.Format("{0}\MeteoWatcherIII-{1}.csv", Path, Fecha)
+                csv = New StreamWriter(New FileStream(CsvName, FileMode.Append, FileAccess.Write))
+                csv.AutoFlush = True
+            End If
+            Logcsv = True
+            ' Readings is emptied and reloaded on every save with CSV checked, even when the CSV
+            ' file was already open.
+            Readings.Clear()
+            Grafico.Carga(CsvName, Readings, Muestras)
+        Else
+            ini.WriteValue("Traza", "CSV", CType(False, String))
+            If Not csv Is Nothing Then
+                csv.Close()
+                csv = Nothing
+            End If
+            Logcsv = False
+        End If
+
+        ' Tema Windows
+        Try
+            If chkRun.Checked Then
+                ini.WriteValue("Windows", "Run", CType(True, String))
+                ' The HKCU entry is written first, so it stays set even if the HKLM write below
+                ' fails. That write usually needs administrator rights, and its failure is only
+                ' logged.
+                My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\Microsoft\Windows\CurrentVersion\Run", "MeteoWatcherIII", Application.ExecutablePath)
+                My.Computer.Registry.SetValue("HKEY_LOCAL_MACHINE\Software\Wow6432Node\Microsoft\Windows\CurrentVersion\Run", "MeteoWatcherIII", Application.ExecutablePath)
+            Else
+                ini.WriteValue("Windows", "Run", CType(False, String))
+                ' Disabling leaves an empty value under Run rather than deleting it.
+                My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\Microsoft\Windows\CurrentVersion\Run", "MeteoWatcherIII", "")
+                My.Computer.Registry.SetValue("HKEY_LOCAL_MACHINE\Software\Wow6432Node\Microsoft\Windows\CurrentVersion\Run", "MeteoWatcherIII", "")
+            End If
+        Catch ex As Exception
+            If Log Then Traza.WriteLine(CType(DateTime.Now, String) & ": Error modificando el Registro de Windows")
+        End Try
+
+        If chkMini.Checked Then
+            ini.WriteValue("Windows", "Mini", CType(True, String))
+            WindowState = FormWindowState.Minimized
+            MWIII_Icon.Icon = My.Resources.Meteo_Green
+            MWIII_Icon.Visible = True
+            MWIII_Icon.BalloonTipIcon = ToolTipIcon.Info
+            MWIII_Icon.BalloonTipTitle = "Meteo Watcher III"
+            MWIII_Icon.BalloonTipText = "Ejecutando"
+            ' Timeout in milliseconds; Windows may shorten how long the balloon stays.
+            MWIII_Icon.ShowBalloonTip(30000)
+            ShowInTaskbar = False
+        Else
+            ini.WriteValue("Windows", "Mini", CType(False, String))
+        End If
+        If Log Then Traza.WriteLine(CType(DateTime.Now, String) & ": Terminada reconfiguracion de parametros")
+        Pestañas.SelectedTab = Watcher
+    End Sub
+
+    Private Sub btnResetConfig_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnResetConfig.Click
+        If Log Then Traza.WriteLine(CType(DateTime.Now, String) & ": Solicita reset de configuración")
+        ' Any later code sees the response only through procesa_trama_config, which is called
+        ' straight after the reset command.
+        ejecuta_comando("ex")
+        If Log Then Traza.WriteLine(CType(DateTime.Now, String) & ": Solicita configuración")
+        procesa_trama_config()
+    End Sub
+
+    Function existeportcom(port As Integer) As Boolean
+        Dim sPuerto As String
+        Dim exists As Boolean = False
+        Dim ports As String()
+        Dim i As Integer
+
+        ports = SerialPort.GetPortNames
+
+        For i = 0 To (ports.Length - 1) Step 1
+            sPuerto = ports(i)
+            ' String.Compare with no options is case-sensitive, so only the exact form "COM" plus
+            ' the number matches.
+            If String.Compare(sPuerto, "COM" & CType(port, String)) = 0 Then
+                exists = True
+                If Log Then Traza.WriteLine(CType(DateTime.Now, String) & ": Existe COM" & CType(port, String))
+            End If
+        Next
+        Return exists
+    End Function
+
+    Private Sub SalvarAlertas_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSalvarAlertas.Click
+        Dim ini As IniFile = New IniFile(CfgPath)
+
+        ' Configuramos auto reset
+        If CType(config.modo_auto, Int32) * -1 <> cbxAuto.SelectedIndex Then
+            ejecuta_comando("ar" & CType(cbxAuto.SelectedIndex, String) & "x")
+        End If
+
+        ' Salvamos las alertas
+        If CType(config.s_cielo, Int32) * -1 <> cbxNubes.SelectedIndex Then
+            ejecuta_comando("ac" & CType(cbxNubes.SelectedIndex, String) & "x")
+        End If
+
+        If CType(config.s_lluvia, Int32) * -1 <> cbxLluvia.SelectedIndex Then
+            ejecuta_comando("aa" & CType(cbxLluvia.SelectedIndex, String) & "x")
+        End If
+
+        If CType(config.s_luz, Int32) * -1 <> cbxLuz.SelectedIndex Then
+            ejecuta_comando("al" & CType(cbxLuz.SelectedIndex, String) & "x")
+        End If
+
+        If CType(config.s_humedad, Int32) * -1 <> cbxHumedad.SelectedIndex Then
+            ejecuta_comando("ah" & CType(cbxHumedad.SelectedIndex, String) & "x")
+        End If
+
+        If CType(config.s_dif_rocio, Int32) * -1 <> cbxRocio.SelectedIndex Then
+            ejecuta_comando("ad" & CType(cbxRocio.SelectedIndex, String) & "x")
+        End If
+
+        If CType(config.s_anemometro, Int32) * -1 <> cbxViento.SelectedIndex Then
+            ejecuta_comando("ag" & CType(cbxViento.SelectedIndex, String) & "x")
+        End If
+
+        ' Configuramos el rele
+        If CType(config.rearme, Decimal) <> udRearme.Value Then
+            ejecuta_comando("st" & CType(udRearme.Value, String) & "x")
+        End If
+
+        If config.use_rele <> chkRele.Checked Then
+            ' As with the heater, a checked box is sent as -1.
+            ejecuta_comando("as" & CType(chkRele.Checked, Integer) & "x")
+        End If
+
+        ' Configuramos el programa externo
+        If chkExterno.Checked Then
+            ' With the external program enabled, an empty path aborts the save. Alert settings
+            ' already sent above stay applied on the device.
+            If bxPrograma.Text.Length = 0 Then
+                MsgBox("ERROR: Debe indicar el programa a ejecutar")
+                Pestañas.SelectedTab = Alertas
+                Exit Sub
+            End If
+            ini.WriteValue("Alerta", "Ejecutar", CType(True, String))
+            ini.WriteValue("Alerta", "Programa", bxPrograma.Text)
+            If CType(config.retardo, Decimal) <> udRetardo.Value Then
+                ejecuta_comando("sp" & CType(udRetardo.Value, String) & "x")
+            End If
+        Else
+            ini.WriteValue("Alerta", "Ejecutar", CType(False, String))
+            ' With no external program, the delay is forced to 0 and sent every time, even if it
+            ' is already 0.
+            udRetardo.Value = 0
+            ejecuta_comando("sp" & CType(udRetardo.Value, String) & "x")
+        End If
+
+        If chkSendMail.Checked Then
+            ini.WriteValue("Alerta", "SendMail", CType(True, String))
+        Else
+            ini.WriteValue("Alerta", "SendMail", CType(False, String))
+        End If
+
+        If chkUpdates.Checked Then
+            ini.WriteValue("Alerta", "Updates", CType(True, String))
+        Else
+            ini.WriteValue("Alerta", "Updates", CType(False, String))
+        End If
+
+        If Log Then Traza.WriteLine(CType(DateTime.Now, String) & ": Terminada reconfiguracion de alertas")
+        Pestañas.SelectedTab = Watcher
+    End Sub
+
+
+    Private Sub SaveMail_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSaveMail.Click
+        Dim ini As IniFile = New IniFile(CfgPath)
+
+        ini.WriteValue("Mail", "SMTP", bxServerSMTP.Text)
+        ini.WriteValue("Mail", "Puerto", bxPuertoSMTP.Text)
+        ini.WriteValue("Mail", "Username", bxUsername.Text)
+        ' The password is stored in the INI as typed.
+        ini.WriteValue("Mail", "Password", bxPassword.Text)
+        ini.WriteValue("Mail", "From", bxFrom.Text)
+        ini.WriteValue("Mail", "To", bxTo.Text)
+        ini.WriteValue("Mail", "Cc", bxCc.Text)
+        ini.WriteValue("Mail", "Observatorio", bxObservatorio.Text)
+
+
+
+        If Log Then Traza.WriteLine(CType(DateTime.Now, String) & ": Terminada configuracion de eMail")
+        Pestañas.SelectedTab = Watcher
+    End Sub
+
+    Private Sub TesteMail_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnTesteMail.Click
+        Dim message As MailMessage = New MailMessage
+        Dim smtpc As SmtpClient
+
+        Try
+            message.From = New MailAddress(bxFrom.Text)
+            message.To.Add(bxTo.Text)
+            message.Subject = bxObservatorio.Text & " - Meteo Watcher III"
+            message.Body = "Esto es una prueba."
+            smtpc = New SmtpClient(bxServerSMTP.Text)
+            ' Non-numeric port text throws here and ends in the generic error box.
+            smtpc.Port = CType(bxPuertoSMTP.Text, Integer)
+            smtpc.Credentials = New System.Net.NetworkCredential(bxUsername.Text, bxPassword.Text)
+            ' With EnableSsl the SmtpClient uses STARTTLS on the given port, so the server must
+            ' offer it.
+            smtpc.EnableSsl = True
+            smtpc.Send(message)
+        Catch ex As Exception
+            MsgBox("Puede existir algún problema en la configuración")
+            Exit Sub
+        End Try
+        MsgBox("Mensaje de prueba enviado")
+        Pestañas.SelectedTab = Watcher
+
+    End Sub
+
+    ''' <summary>
+    ''' Any failure, including bad addresses or port text, is swallowed. The caller gets no sign
+    ''' that the mail was not sent.
+    ''' </summary>
+    Private Sub SendMail(ByVal Texto As String)
+        Dim message As MailMessage = New MailMessage
+        Dim smtpc As SmtpClient
+
+        Try
+            message.From = New MailAddress(bxFrom.Text)
+            ' MailAddressCollection.Add accepts a comma-separated list, so several recipients fit
+            ' in one box.
+            message.To.Add(bxTo.Text)
+            message.Subject = bxObservatorio.Text & " - Meteo Watcher III"
+            message.Body = Texto
+            smtpc = New SmtpClient(bxServerSMTP.Text)
+            smtpc.Port = CType(bxPuertoSMTP.Text, Integer)
+            smtpc.Credentials = New System.Net.NetworkCredential(bxUsername.Text, bxPassword.Text)
+            smtpc.EnableSsl = True
+            smtpc.Send(message)
+        Catch ex As Exception
+            Exit Sub
+        End Try
+
+    End Sub
+
+    Private Sub btnConfGraficas_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnConfGraficas.Click
+        Dim ini As IniFile = New IniFile(CfgPath)
+
+        If chkTCielo.Checked Then
+            ini.WriteValue("Grafica", "TCielo", CType(True, String))
+        Else
+            ini.WriteValue("Grafica", "TCielo", CType(False, String))
+        End If
+
+        If chkTAmbiente.Checked Then
+            ini.WriteValue("Grafica", "TAmbiente", CType(True, String))
+        Else
+            ini.WriteValue("Grafica", "TAmbiente", CType(False, String))
+        End If
+
+        If chkTCaja.Checked Then
+            ini.WriteValue("Grafica", "TCaja", CType(True, String))
+        Else
+            ini.WriteValue("Grafica", "TCaja", CType(False, String))
+        End If
+
+        If chkHumedad.Checked Then
+            ini.WriteValue("Grafica", "Humedad", CType(True, String))
+        Else
+            ini.WriteValue("Grafica", "Humedad", CType(False, String))
+        End If
+
+        If chkRocio.Checked Then
+            ini.WriteValue("Grafica", "Rocio", CType(True, String))
+        Else
+            ini.WriteValue("Grafica", "Rocio", CType(False, String))
+        End If
+
+        If chkLluvia.Checked Then
+            ini.WriteValue("Grafica", "Lluvia", CType(True, String))
+        Else
+            ini.WriteValue("Grafica", "Lluvia", CType(False, String))
+        End If
+
+        If chkLuz.Checked Then
+            ini.WriteValue("Grafica", "Luz", CType(True, String))
+        Else
+            ini.WriteValue("Grafica", "Luz", CType(False, String))
+        End If
+
+        If chkViento.Checked Then
+            ini.WriteValue("Grafica", "Viento", CType(True, String))
+        Else
+            ini.WriteValue("Grafica", "Viento", CType(False, String))
+        End If
+
+        If chkGrCalentador.Checked Then
+            ini.WriteValue("Grafica", "Calentador", CType(True, String))
+        Else
+            ini.WriteValue("Grafica", "Calentador", CType(False, String))
+        End If
+
+        If chkDisparoRele.Checked Then
+            ini.WriteValue("Grafica", "Rele", CType(True, String))
+        Else
+            ini.WriteValue("Grafica", "Rele", CType(False, String))
+        End If
+
+        If chkProgExterno.Checked Then
+            ini.WriteValue("Grafica", "Externo", CType(True, String))
+        Else
+            ini.WriteValue("Grafica", "Externo", CType(False, String))
+        End If
+
+        Pestañas.SelectedTab = Watcher
+    End Sub
+
+    ''' <summary>
+    ''' Left-pads with zeros to totalDigits, then swaps the culture's decimal separator for ".".
+    ''' Under a comma culture Pd("3,5", 5) gives "003.5". The separator and any sign count as
+    ''' digits: Pd("-5", 4) gives "00-5".
+    ''' </summary>
+    Public Function Pd(ByVal n As String, ByVal totalDigits As Integer) As String
+        Dim sn As String
+        Dim lnn As Integer
+
+        lnn = Len(n)
+        If totalDigits > lnn Then
+            sn = StrDup((totalDigits - lnn), "0") & n
+        Else
+            sn = n
+        End If
+        sn = sn.Replace(CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator, ".")
+        Return sn
+    End Function
+
+    ''' <summary>
+    ''' Same as Pd but pads with spaces: Sd("7", 3) gives "  7".
+    ''' </summary>
+    Public Function Sd(ByVal n As String, ByVal totalDigits As Integer) As String
+        Dim sn As String
+        Dim lnn As Integer
+
+        lnn = Len(n)
+        If totalDigits > lnn Then
+            sn = StrDup((totalDigits - lnn), " ") & n
+        Else
+            sn = n
+        End If
+        sn = sn.Replace(CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator, ".")
+        Return sn
+    End Function
+
+    ''' <summary>
+    ''' The late-bound WScript.Shell call needs Option Strict Off.
+    ''' </summary>
+    Public Function ejecuta_programa() As Boolean
+        Dim shell As Object
+        Try
+            shell = CreateObject("WScript.Shell")
+            If Log Then Traza.WriteLine(CType(DateTime.Now, String) & ": Inicio ejecución " & bxPrograma.Text)
+            ' The path is wrapped in quotes so spaces survive. Window style 1 shows the window
+            ' normally, and True makes Run wait, blocking this thread until the program exits.
+            shell.run("""" & bxPrograma.Text & """", 1, True)
+            If Log Then Traza.WriteLine(CType(DateTime.Now, String) & ": Finaliza ejecución " & bxPrograma.Text)
+            Return True
+        Catch e As Exception
+            If Log Then Traza.WriteLine(CType(DateTime.Now, String) & ": No se ha podido ejecutar " & bxPrograma.Text & ". Mensaje: " & e.Message)
+            Return False
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' Bound to the text box's own Click, so clicking the path field opens the dialog.
+    ''' </summary>
+    Private Sub btnPrograma_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bxPrograma.Click
+        Dim DialogPrograma As New OpenFileDialog
+
+        DialogPrograma.Filter = "Script (*.bat *.exe *.vbs)|*.bat;*.exe;*.vbs|All Files|*.*"
+        DialogPrograma.Title = "Usar script"
+        DialogPrograma.InitialDirectory = bxPrograma.Text
+        DialogPrograma.RestoreDirectory = True
+
+        DialogResult = DialogPrograma.ShowDialog
+        If DialogResult = DialogResult.OK Then
+            bxPrograma.Text = DialogPrograma.FileName
+        ElseIf DialogResult = DialogResult.Cancel Then
+            ' Cancelling clears the stored path rather than keeping the previous one.
+            bxPrograma.Text = ""
+            ' Accion canceladda por el usuario
+            Exit Sub
+        End If
+
+    End Sub
+
+
+    Private Sub Reset_Click(sender As System.Object, e As System.EventArgs) Handles btnReset.Click
+        ejecuta_comando("zx")
+        btnReset.BackColor = Color.LightCoral
+    End Sub
+
+    Private Sub btnGrafica_Click(sender As System.Object, e As System.EventArgs) Handles btnGrafica.Click
+        ' The indices follow the same order as the Grafica keys saved in btnConfGraficas_Click.
+        graficas(0) = chkTCielo.Checked
+        graficas(1) = chkTAmbiente.Checked
+        graficas(2) = chkTCaja.Checked
+        graficas(3) = chkHumedad.Checked
+        graficas(4) = chkRocio.Checked
+        graficas(5) = chkLluvia.Checked
+        graficas(6) = chkLuz.Checked
+        graficas(7) = chkViento.Checked
+        graficas(8) = chkGrCalentador.Checked
+        graficas(9) = chkDisparoRele.Checked
+        graficas(10) = chkProgExterno.Checked
+        ' A closed chart form is disposed and cannot be shown again, so a new one is created.
+        If Grafico.Visible = False Then
+            Grafico = New Dibuja_Grafico
+        End If
+        Grafico.Dibuja(Readings, Muestras, ImgName, graficas)
+        Grafico.Show()
+    End Sub
+
+
+    Private Sub Timer_Tick(sender As System.Object, e As System.EventArgs) Handles Temporizador.Tick
+        ' The chart is redrawn only while its window is open. The checkboxes are reread each tick,
+        ' so changes appear without pressing the button.
+        If Grafico.Visible = True Then
+            graficas(0) = chkTCielo.Checked
+            graficas(1) = chkTAmbiente.Checked
+            graficas(2) = chkTCaja.Checked
+            graficas(3) = chkHumedad.Checked
+            graficas(4) = chkRocio.Checked
+            graficas(5) = chkLluvia.Checked
+            graficas(6) = chkLuz.Checked
+            graficas(7) = chkViento.Checked
+            graficas(8) = chkGrCalentador.Checked
+            graficas(9) = chkDisparoRele.Checked
+            graficas(10) = chkProgExterno.Checked
+            Grafico.Dibuja(Readings, Muestras, ImgName, graficas)
+            Grafico.Show()
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Bound to both Scroll and ValueChanged, so one slider move can send the "h" command twice.
+    ''' </summary>
+    Private Sub tbCalentador_ValueChanged(sender As System.Object, e As System.EventArgs) Handles tbCalentador.Scroll, tbCalentador.ValueChanged
+        Dim value As Integer
+        value = tbCalentador.Value
+        ' Any value above 0 counts as on. Only 0 turns the heater off.
+        If tbCalentador.Value > 0 Then
+            lbCalentador.Text = "On"
+            lbCalentador.BackColor = System.Drawing.Color.LightCoral
+            If Log Then Traza.WriteLine(CType(DateTime.Now, String) & ": Encendido calentador al " & CType(tbCalentador.Value, String) & "%")
+        Else
+            lbCalentador.Text = "Off"
+            lbCalentador.BackColor = SystemColors.Control
+            If Log Then Traza.WriteLine(CType(DateTime.Now, String) & ": Apagado calentador")
+        End If
+        lblCalentador.Text = String.Format(CType(tbCalentador.Value, String), "###") & "%"
+        ejecuta_comando("h" & CType(value, String) & "x")
+        End Sub
+End Class
