@@ -211,7 +211,9 @@ Partial Public Class MeteoWatcherIII
 
     Function existeportcom(port As Integer) As Boolean
         Dim sPuerto As String
-        Dim exists As Boolean = False
+        ' Under Mono, PortName "COMn" opens the device file COMn in the working folder, so that
+        ' file counts as the port. On Windows no such file exists.
+        Dim exists As Boolean = File.Exists("COM" & CType(port, String))
         Dim ports As String()
         Dim i As Integer
 

@@ -728,7 +728,9 @@ Partial Public Class MeteoWatcherIII
                 ' reply split across chunks is joined. A gap longer than 100 ms ends the frame.
                 While puertoserie.BytesToRead > 0
 
-                    leidos = puertoserie.Read(tra, 0, traa)
+                    ' Mono's Read(Char()) waits until every character asked for has come, so only
+                    ' those already waiting are asked for, as Windows returns them.
+                    leidos = puertoserie.Read(tra, 0, Math.Min(traa, puertoserie.BytesToRead))
                     Trama = Trama + New String(tra, 0, leidos)
 
                     If Log And Serie_enabled Then
