@@ -17,7 +17,8 @@ Public Class Dibuja_Grafico
         Dim Read_Time As String
 
 
-        Using MyReader As New TextFieldParser(CsvName)
+        ' The CSV stays open for writing meanwhile; Mono's TextFieldParser(path) does not share it.
+        Using MyReader As New TextFieldParser(New IO.FileStream(CsvName, IO.FileMode.Open, IO.FileAccess.Read, IO.FileShare.ReadWrite))
 
             MyReader.TextFieldType = Microsoft.VisualBasic.FileIO.FieldType.Delimited
 

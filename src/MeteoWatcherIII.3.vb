@@ -14,6 +14,10 @@ Partial Public Class MeteoWatcherIII
 
     Private Sub Form_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim config As IniFile
+        ' Mono raises Load again each time ShowInTaskbar recreates the window; the form loads once.
+        Static Cargado As Boolean
+        If Cargado Then Exit Sub
+        Cargado = True
 
         Directory.CreateDirectory(Path)                         'crea el directorio para guardar la configuracion
         bxVersion.AppendText("Version: " + version)             'muestra version de software
@@ -89,7 +93,8 @@ Partial Public Class MeteoWatcherIII
             ' The CSV name uses Fecha while the trace uses FechaHora. In Append mode, an existing
             ' CSV keeps its rows, and Carga is given that same file with the Muestras limit.
             CsvName = String.Format("{0}\MeteoWatcherIII-{1}.csv", Path, Fecha) 'fichero CSV
-            csv = New StreamWriter(New FileStream(CsvName, FileMode.Append, FileAccess.Write)) 'Abre el fichero para su escritura
+            ' FileShare.Read, Windows' default: Mono's for a writer is None, which keeps Carga out.
+            csv = New StreamWriter(New FileStream(CsvName, FileMode.Append, FileAccess.Write, FileShare.Read)) 'Abre el fichero para su escritura
             csv.AutoFlush = True
             Logcsv = True
             Call Grafico.Carga(CsvName, Readings, Muestras)     'si existe y no esta vacio, carga datos en la gráfica.

@@ -146,7 +146,8 @@ Partial Public Class MeteoWatcherIII
             ini.WriteValue("Traza", "CSV", CType(True, String))
             If csv Is Nothing Then
                 CsvName = String.Format("{0}\MeteoWatcherIII-{1}.csv", Path, Fecha)
-                csv = New StreamWriter(New FileStream(CsvName, FileMode.Append, FileAccess.Write))
+                ' FileShare.Read, Windows' default: Mono's for a writer is None, which keeps Carga out.
+                csv = New StreamWriter(New FileStream(CsvName, FileMode.Append, FileAccess.Write, FileShare.Read))
                 csv.AutoFlush = True
             End If
             Logcsv = True

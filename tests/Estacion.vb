@@ -134,6 +134,22 @@ Public Class Estacion
         Return CType(Bomba.Invoke(funcion), T)
     End Function
 
+    ''' <summary>Opens a tab as a person does; Configura and Alertas read the station's configuration.</summary>
+    Public Sub Abre(ByVal pestaña As TabPage)
+        Ejecuta(Sub() Form.Pestañas.SelectedTab = pestaña)
+    End Sub
+
+    ''' <summary>Presses a button of the open tab; without waiting, for one that opens a modal box.</summary>
+    Public Sub Pulsa(ByVal boton As Button, Optional ByVal espera As Boolean = True)
+        If espera Then Ejecuta(Sub() boton.PerformClick()) Else Publica(Sub() boton.PerformClick())
+    End Sub
+
+    ''' <summary>Restores the station's factory configuration with btnResetConfig.</summary>
+    Public Sub Fabrica()
+        Abre(Form.Configura)
+        Pulsa(Form.btnResetConfig)
+    End Sub
+
     ''' <summary>Runs on the UI thread without waiting, for what opens a modal box.</summary>
     Public Sub Publica(ByVal accion As Action)
         Bomba.BeginInvoke(accion)

@@ -23,8 +23,8 @@ Module Station
 
     Dim Configuracion As New Dictionary(Of String, String)
     Dim Calentador As String = "0"
-    ' Hora del fichero de lecturas cuando "zx" desarmó el relé: el relé sigue a 0 hasta que cambie.
-    Dim ReleDesarmado As Date = Date.MinValue
+    ' Texto del fichero de lecturas cuando "zx" desarmó el relé: el relé sigue a 0 hasta que cambie.
+    Dim ReleDesarmado As String = Nothing
 
     Sub Main(ByVal args As String())
         Dim fichero As String = args(0)
@@ -62,7 +62,7 @@ Module Station
         If comando = "e" Then Fabricar()
         If comando = "z" Then
             Fabricar()
-            ReleDesarmado = File.GetLastWriteTime(fichero)
+            ReleDesarmado = File.ReadAllText(fichero)
         End If
         If comando.StartsWith("h") Then Calentador = comando.Substring(1)
         If comando.Length > 2 AndAlso Ajustes.ContainsKey(comando.Substring(0, 2)) Then
@@ -82,14 +82,13 @@ Module Station
         If raw IsNot Nothing Then
             lineas.Remove(raw)
             File.WriteAllLines(fichero, lineas)
-            ReleDesarmado = If(ReleDesarmado = Date.MinValue, ReleDesarmado, File.GetLastWriteTime(fichero))
             Return raw.Substring(4)
         End If
         For Each linea As String In lineas
             If linea.Contains("=") Then valores(linea.Substring(0, linea.IndexOf("="c)).Trim()) = linea.Substring(linea.IndexOf("="c) + 1).Trim()
         Next
         valores("X") = Calentador
-        If ReleDesarmado = File.GetLastWriteTime(fichero) Then valores("D") = "0" Else ReleDesarmado = Date.MinValue
+        If ReleDesarmado = File.ReadAllText(fichero) Then valores("D") = "0" Else ReleDesarmado = Nothing
         Dim trama As New StringBuilder("3")
         For Each letra As String In Lecturas
             trama.Append(letra & ":" & If(valores.ContainsKey(letra), valores(letra), "0") & "/")
