@@ -111,7 +111,7 @@ Public Class Estacion
         ' Read by another process: Mono refuses a second handle on a file the program writes.
         fichero = fichero.Replace("\", "/")
         If Not File.Exists(fichero) Then Return ""
-        Using cat As Process = Process.Start(New ProcessStartInfo("cat", """" & fichero & """") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        Using cat As Process = Process.Start(New ProcessStartInfo("cat", """" & fichero & """") With {.UseShellExecute = False, .RedirectStandardOutput = True, .StandardOutputEncoding = Text.Encoding.UTF8})
             Return cat.StandardOutput.ReadToEnd()
         End Using
     End Function
