@@ -24,6 +24,7 @@ Public Class Estacion
     Public ReadOnly Correo As String
     Public Form As Ventana
     Private Bomba As Control
+    Private Fallo As Exception
     Private Socat As Process
     Private ReadOnly Smtp As Process
 
@@ -35,6 +36,8 @@ Public Class Estacion
         File.WriteAllText(Path.Combine(Datos, "MeteoWatcherIII.ini"), "[ComPort]" & vbLf & "ComPort=3" & vbLf)
         Dim listo As New ManualResetEvent(False)
         Dim hilo As New Thread(Sub()
+                                   ' An exception on this thread is kept for the test that waits, not left to end the application.
+                                   AddHandler Application.ThreadException, Sub(o, a) Fallo = a.Exception
                                    Bomba = New Control()
                                    Bomba.CreateControl()
                                    listo.Set()
@@ -158,16 +161,16 @@ Public Class Estacion
     Public Sub Espera(ByVal condicion As Func(Of Boolean), Optional ByVal segundos As Integer = 20)
         Dim limite As Date = Date.Now.AddSeconds(segundos)
         Do Until Ejecuta(condicion)
-            If Date.Now > limite Then Throw New TimeoutException("Condición no cumplida en " & segundos & " s")
+            If Date.Now > limite Then Throw New TimeoutException("Condición no cumplida en " & segundos & " s", Fallo)
             Thread.Sleep(100)
         Loop
     End Sub
 
-    ''' <summary>Waits for the next modal box (a message or a dialog), returns it open.</summary>
+    ''' <summary>Waits for the next message box or file dialog (the framework's own forms), returns it open.</summary>
     Public Function Modal(Optional ByVal segundos As Integer = 20) As Form
         Dim abierto As Form = Nothing
         Espera(Function()
-                   abierto = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.Modal)
+                   abierto = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.Visible AndAlso f.GetType().Namespace = "System.Windows.Forms")
                    Return abierto IsNot Nothing
                End Function, segundos)
         Return abierto
@@ -199,3 +202,4 @@ Public Class Estacion
         Socat.Kill()
     End Sub
 End Class
+

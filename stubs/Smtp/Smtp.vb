@@ -95,7 +95,7 @@ Module Smtp
                     texto.AppendLine(If(dato.StartsWith(".."), dato.Substring(1), dato))
                 Loop
                 Mensajes += 1
-                File.WriteAllText(Path.Combine(Carpeta, Date.Now.ToString("yyyyMMdd-HHmmss-") & Mensajes & ".eml"), texto.ToString())
+                File.WriteAllText(Path.Combine(Carpeta, Date.Now.ToString("yyyyMMdd-HHmmss-") & Mensajes.ToString("0000") & ".eml"), texto.ToString())
                 Responde("250 OK: queued")
             ElseIf orden = "QUIT" Then
                 Responde("221 Bye")
