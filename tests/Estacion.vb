@@ -130,11 +130,16 @@ Public Class Estacion
 
     ''' <summary>Runs on the UI thread and waits for it.</summary>
     Public Sub Ejecuta(ByVal accion As Action)
-        Bomba.Invoke(accion)
+        Ejecuta(Function()
+                    accion()
+                    Return True
+                End Function)
     End Sub
 
     Public Function Ejecuta(Of T)(ByVal funcion As Func(Of T)) As T
-        Return CType(Bomba.Invoke(funcion), T)
+        Dim resultado As IAsyncResult = Bomba.BeginInvoke(funcion)
+        If Not resultado.AsyncWaitHandle.WaitOne(90000) Then Throw New TimeoutException("La ventana no responde", Fallo)
+        Return CType(Bomba.EndInvoke(resultado), T)
     End Function
 
     ''' <summary>Opens a tab as a person does; Configura and Alertas read the station's configuration.</summary>
@@ -187,12 +192,14 @@ Public Class Estacion
     ''' <summary>Starts a second window with no station behind it: the INI file's port is one with no device.</summary>
     Public Function VentanaSinEstacion() As Ventana
         Dim fichero As String = Path.Combine(Datos, "MeteoWatcherIII.ini")
-        File.WriteAllText(fichero, Ini().Replace("ComPort=3", "ComPort=9"))
+        ' Nor a CSV: the connected window may hold today's open.
+        Dim antes As String = Ini()
+        File.WriteAllText(fichero, antes.Replace("ComPort=3", "ComPort=9").Replace("CSV=True", "CSV=False"))
         Thread.Sleep(1100) ' its trace log is named by the second
         Dim otra As Ventana = Ejecuta(Function() New Ventana())
         Publica(Sub() otra.Show())
         Dim texto As String = Mensaje()
-        File.WriteAllText(fichero, Ini().Replace("ComPort=9", "ComPort=3"))
+        File.WriteAllText(fichero, Ini().Replace("ComPort=9", "ComPort=3").Replace("CSV=False", If(antes.Contains("CSV=True"), "CSV=True", "CSV=False")))
         Assert.Equal("El puerto COM9 no existe", texto)
         Return otra
     End Function

@@ -107,7 +107,10 @@ Namespace System.Windows.Forms.DataVisualization.Charting
                 Using g As Graphics = Graphics.FromImage(imagen)
                     Dibuja(g)
                 End Using
-                imagen.Save(imageFileName, format)
+                ' Through a managed stream, so that the program's "\" paths are mapped as for its other files.
+                Using fichero As New IO.FileStream(imageFileName, IO.FileMode.Create)
+                    imagen.Save(fichero, format)
+                End Using
             End Using
             Invalidate()
         End Sub
