@@ -18,6 +18,6 @@ if [ ! -f "$cert.pfx" ]; then
 fi
 if ! cmp -s "$cert.crt" /usr/local/share/ca-certificates/mwiii-smtp-stand-in.crt; then
   cp "$cert.crt" /usr/local/share/ca-certificates/mwiii-smtp-stand-in.crt
-  update-ca-certificates >/dev/null 2>&1
+  update-ca-certificates --fresh >/dev/null 2>&1
 fi
 grep -q 'www.mwiii-updates.example' /etc/hosts || echo '127.0.0.1 www.mwiii-updates.example' >> /etc/hosts

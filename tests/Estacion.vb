@@ -25,6 +25,7 @@ Public Class Estacion
     Public Form As Ventana
     Private Bomba As Control
     Private Fallo As Exception
+    Private Pendientes As Integer
     Private Socat As Process
     Private ReadOnly Smtp As Process
 
@@ -160,7 +161,14 @@ Public Class Estacion
 
     ''' <summary>Runs on the UI thread without waiting, for what opens a modal box.</summary>
     Public Sub Publica(ByVal accion As Action)
-        Bomba.BeginInvoke(accion)
+        Threading.Interlocked.Increment(Pendientes)
+        Bomba.BeginInvoke(Sub()
+                              Try
+                                  accion()
+                              Finally
+                                  Threading.Interlocked.Decrement(Pendientes)
+                              End Try
+                          End Sub)
     End Sub
 
     Public Sub Espera(ByVal condicion As Func(Of Boolean), Optional ByVal segundos As Integer = 20)
@@ -175,10 +183,14 @@ Public Class Estacion
     Public Function Modal(Optional ByVal segundos As Integer = 20) As Form
         Dim abierto As Form = Nothing
         Espera(Function()
-                   abierto = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.Visible AndAlso f.GetType().Namespace = "System.Windows.Forms")
+                   abierto = Application.OpenForms.Cast(Of Form).FirstOrDefault(AddressOf EsCaja)
                    Return abierto IsNot Nothing
                End Function, segundos)
         Return abierto
+    End Function
+
+    Private Shared Function EsCaja(ByVal f As Form) As Boolean
+        Return f.Visible AndAlso f.GetType().Namespace = "System.Windows.Forms"
     End Function
 
     ''' <summary>Waits for the next message box, closes it and returns its text.</summary>
@@ -186,6 +198,8 @@ Public Class Estacion
         Dim caja As Form = Modal(segundos)
         Dim texto As String = Campo(Of String)("msgbox_text", caja)
         Ejecuta(Sub() caja.Close())
+        ' What opened it goes on: wait for its end, or for the next box it opens.
+        Espera(Function() Pendientes = 0 OrElse Application.OpenForms.Cast(Of Form).Any(Function(f) f IsNot caja AndAlso EsCaja(f)))
         Return texto
     End Function
 
