@@ -11,7 +11,8 @@ done
 gcc -shared -fPIC -O2 -o "$top/stubs/pty/ptyserial.so" "$top/stubs/pty/ptyserial.c" -ldl
 cert="$top/stubs/Smtp/localhost"
 if [ ! -f "$cert.pfx" ]; then
-  openssl req -x509 -newkey rsa:2048 -nodes -days 3650 -subj /CN=localhost -addext subjectAltName=DNS:localhost \
+  # A subject of its own: Mono looks a self-signed certificate's issuer up by name.
+  openssl req -x509 -newkey rsa:2048 -nodes -days 3650 -subj "/O=MeteoWatcherIII stand-in $(date +%s%N)/CN=localhost" -addext subjectAltName=DNS:localhost \
     -keyout "$cert.key" -out "$cert.crt" 2>/dev/null
   openssl pkcs12 -export -certpbe PBE-SHA1-3DES -keypbe PBE-SHA1-3DES -macalg sha1 -passout pass:stand-in \
     -inkey "$cert.key" -in "$cert.crt" -out "$cert.pfx"
