@@ -171,6 +171,11 @@ Public Class Estacion
                           End Sub)
     End Sub
 
+    ''' <summary>Waits for what Publica started to end.</summary>
+    Public Sub Termina(Optional ByVal segundos As Integer = 20)
+        Espera(Function() Pendientes = 0, segundos)
+    End Sub
+
     Public Sub Espera(ByVal condicion As Func(Of Boolean), Optional ByVal segundos As Integer = 20)
         Dim limite As Date = Date.Now.AddSeconds(segundos)
         Do Until Ejecuta(condicion)

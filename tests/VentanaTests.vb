@@ -10,12 +10,8 @@ Public Class VentanaTests
 
     ''' <summary>Runs the start's second half (Inicializa's tick) and waits for it to end.</summary>
     Private Sub Inicializa()
-        Dim hecho As Boolean = False
-        E.Publica(Sub()
-                      E.Metodo("Inicializa_Tick", Nothing, EventArgs.Empty)
-                      hecho = True
-                  End Sub)
-        E.Espera(Function() hecho)
+        E.Publica(Sub() E.Metodo("Inicializa_Tick", Nothing, EventArgs.Empty))
+        E.Termina()
     End Sub
 
     <Fact>
@@ -74,15 +70,11 @@ Public Class VentanaTests
     Public Sub SinEnlaceAvisaQueReiniciaYLuegoQueSeRecupera()
         E.Lecturas()
         E.ParaEstacion()
-        Dim hecho As Boolean = False
-        E.Publica(Sub()
-                      E.Metodo("procesa_trama_telemetria", Nothing, EventArgs.Empty)
-                      hecho = True
-                  End Sub)
+        E.Publica(Sub() E.Metodo("procesa_trama_telemetria", Nothing, EventArgs.Empty))
         E.Espera(Function() E.Form.bxDia.Text = "Reiniciando" AndAlso E.Form.bxHora.Text = "Comunicación", 30)
         E.IniciaEstacion()
         E.Espera(Function() E.Form.bxDia.Text = "Recuperada", 30)
-        E.Espera(Function() hecho)
+        E.Termina()
         Assert.Contains("Ard - Desconectando puerto", E.Traza())
     End Sub
 End Class
