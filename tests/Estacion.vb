@@ -1,4 +1,3 @@
-Imports System.Net.Sockets
 Imports System.Reflection
 Imports System.Threading
 Imports Ventana = MeteoWatcherIII.MeteoWatcherIII
@@ -161,12 +160,12 @@ Public Class Estacion
 
     ''' <summary>Runs on the UI thread without waiting, for what opens a modal box.</summary>
     Public Sub Publica(ByVal accion As Action)
-        Threading.Interlocked.Increment(Pendientes)
+        Interlocked.Increment(Pendientes)
         Bomba.BeginInvoke(Sub()
                               Try
                                   accion()
                               Finally
-                                  Threading.Interlocked.Decrement(Pendientes)
+                                  Interlocked.Decrement(Pendientes)
                               End Try
                           End Sub)
     End Sub

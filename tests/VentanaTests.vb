@@ -8,10 +8,14 @@ Public Class VentanaTests
         E = estacion
     End Sub
 
-    ''' <summary>Runs the start's second half (Inicializa's tick) and waits for it to end.</summary>
+    ''' <summary>
+    ''' Runs the start's second half (Inicializa's tick), waits for it to end and stops Muestreo
+    ''' again, which the tick restarts.
+    ''' </summary>
     Private Sub Inicializa()
         E.Publica(Sub() E.Metodo("Inicializa_Tick", Nothing, EventArgs.Empty))
         E.Termina()
+        E.Ejecuta(Sub() E.Form.Muestreo.Stop())
     End Sub
 
     <Fact>
@@ -42,10 +46,7 @@ Public Class VentanaTests
         servidor.Kill()
         servidor.WaitForExit()
         Inicializa()
-        E.Ejecuta(Sub()
-                      E.Form.chkUpdates.Checked = False
-                      E.Form.Muestreo.Stop()
-                  End Sub)
+        E.Ejecuta(Sub() E.Form.chkUpdates.Checked = False)
     End Sub
 
     <Fact>
@@ -62,7 +63,6 @@ Public Class VentanaTests
                       Assert.False(E.Form.MWIII_Icon.Visible)
                       Assert.True(E.Form.ShowInTaskbar)
                       E.Form.chkMini.Checked = False
-                      E.Form.Muestreo.Stop()
                   End Sub)
     End Sub
 
