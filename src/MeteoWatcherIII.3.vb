@@ -491,11 +491,21 @@ Partial Public Class MeteoWatcherIII
         Loop
     End Sub
 
+    ' Mono raises a page's Enter again on each focus move inside it, and Leave only when the focus
+    ' leaves the page; so each page is read once a visit, when it is entered, as on Windows.
+    Private Leida As TabPage
+
+    Private Sub Pestaña_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Configura.Leave, Alertas.Leave, Grafica.Leave
+        Leida = Nothing
+    End Sub
+
     'envia solicitud para recoger la configuracion actual
     Private Sub Configura_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Configura.Enter
         ' The configuration is re-read from the station each time the tab is entered, so the
         ' controls show the station's current values. Nothing is requested while puertoserie is
         ' Nothing.
+        If Leida Is Configura Then Exit Sub
+        Leida = Configura
         If puertoserie IsNot Nothing Then
             Call procesa_trama_config() 'actuañiza el contenido de todos los controles de la pestaña de configuración
         End If
@@ -503,6 +513,8 @@ Partial Public Class MeteoWatcherIII
 
     'envia solicitud para recoger la configuracion actual
     Private Sub Alertas_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Alertas.Enter
+        If Leida Is Alertas Then Exit Sub
+        Leida = Alertas
         If puertoserie IsNot Nothing Then
             Call procesa_trama_config()
         End If
@@ -510,6 +522,8 @@ Partial Public Class MeteoWatcherIII
 
     Private Sub Grafica_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Grafica.Enter
         ' Each visit to the tab resets the series checkboxes from the settings file.
+        If Leida Is Grafica Then Exit Sub
+        Leida = Grafica
         chkTCielo.Checked = config_logico("Grafica", "TCielo", True)
         chkTAmbiente.Checked = config_logico("Grafica", "TAmbiente", True)
         chkTCaja.Checked = config_logico("Grafica", "TCaja", True)

@@ -12,13 +12,21 @@ Public Class AlertasTests
         E.Abre(E.Form.Alertas)
         Dim marca As Integer = E.Comandos().Count
         E.Ejecuta(Sub()
+                      E.Form.cbxAuto.Focus()
                       E.Form.cbxAuto.SelectedIndex = 1
+                      E.Form.cbxLuz.Focus()
                       E.Form.cbxLuz.SelectedIndex = 1
+                      E.Form.udRearme.Focus()
                       E.Form.udRearme.Value = 120
+                      E.Form.chkRele.Focus()
                       E.Form.chkRele.Checked = True
+                      E.Form.chkExterno.Focus()
                       E.Form.chkExterno.Checked = False
+                      E.Form.chkSendMail.Focus()
                       E.Form.chkSendMail.Checked = True
+                      E.Form.chkUpdates.Focus()
                       E.Form.chkUpdates.Checked = False
+                      E.Form.btnSalvarAlertas.Focus()
                   End Sub)
         E.Pulsa(E.Form.btnSalvarAlertas)
         Assert.Equal({"ar1x", "al1x", "st120x", "as-1x", "sp0x"}, E.Comandos(marca))

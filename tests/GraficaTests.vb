@@ -60,8 +60,11 @@ Public Class GraficaTests
     Public Sub LasSeriesSeGuardanYSeLeenAlEntrarEnLaPestaña()
         E.Abre(E.Form.Grafica)
         E.Ejecuta(Sub()
+                      E.Form.chkLuz.Focus()
                       E.Form.chkLuz.Checked = False
+                      E.Form.chkViento.Focus()
                       E.Form.chkViento.Checked = False
+                      E.Form.btnConfGraficas.Focus()
                   End Sub)
         E.Pulsa(E.Form.btnConfGraficas)
         Assert.Contains("Luz=False" & vbLf & "Viento=False", E.Ini().Replace(vbCr, ""))
