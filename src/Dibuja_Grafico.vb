@@ -66,6 +66,8 @@ Public Class Dibuja_Grafico
 
                 Catch ex As MalformedLineException
                     If vDebugger Then MsgBox("Line " & ex.Message & " is invalid.  Skipping")
+                Catch ex As IndexOutOfRangeException
+                    ' A line with fewer than 13 fields, such as a last line cut short.
                 End Try
 
             End While

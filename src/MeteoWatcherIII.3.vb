@@ -185,6 +185,9 @@ Partial Public Class MeteoWatcherIII
             stream = response.GetResponseStream()
             reader = New IO.StreamReader(stream)
             Updown = reader.ReadToEnd
+            reader.Close()
+            stream.Close()
+            response.Close()
             ' Only a downloaded file whose first character is "4" is parsed; anything else is
             ' ignored without a message.
             If Updown(0) = "4" Then 'La primera version de esta utilidad es la v4.x.x
@@ -200,23 +203,20 @@ Partial Public Class MeteoWatcherIII
                 pose = InStr(pos + 1, Updown, SearchChar)
                 versionsw = Mid(Updown, pos + 2, pose - pos - 2)
                 text = bxFirmware.Text
-                ' Versions are compared as text with String.Compare, not as numbers.
-                If (String.Compare(text, versionfw) < 0) Then
+                ' Versions are compared part by part as numbers, so 1.10 is newer than 1.9.
+                If (New Version(text) < New Version(versionfw)) Then
                     If Log Then
                         Traza.WriteLine(DateTime.Now & ": Existe nueva versión de Firmware")
                     End If
                     MsgBox("Hay disponible una nueva versión del Firmware :  " + versionfw + vbCrLf + "puede descargarla desde " + "http://www.mwiii-updates.example/utilidades/MWIII/MeteoWatcherIII.html")
                 End If
-                If (String.Compare(version, versionsw) < 0) Then
+                If (New Version(version) < New Version(versionsw)) Then
                     If Log Then
                         Traza.WriteLine(DateTime.Now & ": Existe nueva versión de Software")
                     End If
                     MsgBox("Hay disponible una nueva versión del Software :  " + versionsw + vbCrLf + "puede descargarla desde " + "http://www.mwiii-updates.example/utilidades/MWIII/MeteoWatcherIII.html")
                 End If
             End If
-            reader.Close()
-            stream.Close()
-            response.Close()
 
         Catch ex As Exception
             'Puede faltar permiso para ejecutar, por proxy, etc. En cualquier caso, esta parte
@@ -267,6 +267,14 @@ Partial Public Class MeteoWatcherIII
     Private Function ejecuta_comando(ByVal cmd As String) As String
         Dim Reintentando As Boolean = False
         Dim icono As Boolean = False
+        Dim Previa As String
+        ' A command sent by an event that the DoEvents below runs while another command waits (a
+        ' timer tick, a tab's Enter) waits for that one's reply first, and gives it back after.
+        Do While Enviar_Comando
+            Thread.Sleep(100)
+            Application.DoEvents()
+        Loop
+        Previa = Trama
         ' The station works with "." as the decimal separator, so any local separator in the
         ' command is changed to "." before sending. In a culture that uses ",", the text "3,9"
         ' goes out as "3.9".
@@ -329,8 +337,9 @@ Partial Public Class MeteoWatcherIII
         ' The reply is turned back to the local decimal separator so callers can convert its
         ' fields to Single with the current culture. Where "," is the separator, "3.9" becomes
         ' "3,9".
-        Trama = Trama.Replace(".", NumberFormatInfo.CurrentInfo.NumberDecimalSeparator)
-        Return Trama
+        Dim Respuesta As String = Trama.Replace(".", NumberFormatInfo.CurrentInfo.NumberDecimalSeparator)
+        Trama = Previa
+        Return Respuesta
     End Function
 
     Private Sub procesa_trama_modelo()

@@ -350,6 +350,8 @@ Partial Public Class MeteoWatcherIII
             ' offer it.
             smtpc.EnableSsl = True
             smtpc.Send(message)
+            smtpc.Dispose()
+            message.Dispose()
         Catch ex As Exception
             MsgBox("Puede existir algún problema en la configuración")
             Exit Sub
@@ -360,8 +362,8 @@ Partial Public Class MeteoWatcherIII
     End Sub
 
     ''' <summary>
-    ''' Any failure, including bad addresses or port text, is swallowed. The caller gets no sign
-    ''' that the mail was not sent.
+    ''' Any failure, including bad addresses or port text, is written to the trace only. The caller
+    ''' gets no sign that the mail was not sent.
     ''' </summary>
     Private Sub SendMail(ByVal Texto As String)
         Dim message As MailMessage = New MailMessage
@@ -379,7 +381,10 @@ Partial Public Class MeteoWatcherIII
             smtpc.Credentials = New System.Net.NetworkCredential(bxUsername.Text, bxPassword.Text)
             smtpc.EnableSsl = True
             smtpc.Send(message)
+            smtpc.Dispose()
+            message.Dispose()
         Catch ex As Exception
+            If Log Then Traza.WriteLine(CType(DateTime.Now, String) & ": No se ha podido enviar el correo. Mensaje: " & ex.Message)
             Exit Sub
         End Try
 

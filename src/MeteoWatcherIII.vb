@@ -117,11 +117,10 @@ Partial Public Class MeteoWatcherIII
     Dim FechaHora As String = Date.Now.ToString("yyyyMMdd-HHmmss") 'Cadena con fecha y hora Año, mes, día, hora, minutos y segundos
     Dim Fecha As String = Date.Now.ToString("yyyyMMdd")             'Cadena con fecha
     ''' <summary>
-    ''' The string is turned into a Date at run time by Visual Basic's late conversion rather than
-    ''' written as a Date literal. 30/12/1899 is the OLE Automation day zero, and every timestamp
-    ''' here is counted from it.
+    ''' A Date literal, month first whatever the regional settings. 30/12/1899 is the OLE
+    ''' Automation day zero, and every timestamp here is counted from it.
     ''' </summary>
-    Dim FechaCero As Date = "#30/12/1899#"                          'Fecha primera celda de conteo de calendario
+    Dim FechaCero As Date = #12/30/1899#                            'Fecha primera celda de conteo de calendario
     ''' <summary>
     ''' Same order rule as CfgPath: it depends on Path being set first.
     ''' </summary>

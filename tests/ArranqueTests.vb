@@ -23,6 +23,19 @@ Public Class ArranqueTests
     End Sub
 
     <Fact>
+    Public Sub LaVentanaSeCreaConElMesDelante()
+        E.Ejecuta(Sub()
+                      Dim cultura As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+                      Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-US")
+                      Try
+                          Call New Ventana().Dispose()
+                      Finally
+                          Threading.Thread.CurrentThread.CurrentCulture = cultura
+                      End Try
+                  End Sub)
+    End Sub
+
+    <Fact>
     Public Sub ConEstacionMuestraSuModeloYSuConfiguracion()
         E.Ejecuta(Sub()
                       Assert.Equal("Arduino-UNO", E.Form.bxHardware.Text)

@@ -114,6 +114,21 @@ Public Class LecturasTests
     End Sub
 
     <Fact>
+    Public Sub UnaLecturaMientrasElCalentadorEsperaAlEnlaceNoLoPisa()
+        E.Lecturas()
+        E.ParaEstacion()
+        Dim marca As Integer = E.Comandos().Count
+        E.Publica(Sub() E.Form.tbCalentador.Value = 30)
+        E.Publica(Sub() E.Metodo("procesa_trama_telemetria", Nothing, EventArgs.Empty))
+        E.Espera(Function() E.Campo(Of Integer)("reintentos") > 0, 30)
+        E.IniciaEstacion()
+        E.Termina(60)
+        Assert.Equal({"h30x", "tx"}, E.Comandos(marca))
+        E.Ejecuta(Sub() Assert.Equal(30, E.Form.tbCalentador.Value))
+        E.Ejecuta(Sub() E.Form.tbCalentador.Value = 0)
+    End Sub
+
+    <Fact>
     Public Sub ResetDeLaEstacionPoneElBotonCoralHastaLaSiguienteLectura()
         E.Abre(E.Form.Watcher)
         Dim marca As Integer = E.Comandos().Count
