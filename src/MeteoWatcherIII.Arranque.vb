@@ -256,7 +256,7 @@ Partial Public Class MeteoWatcherIII
             MWIII_Icon.Visible = False
             ShowInTaskbar = True
         End If
-        ' The update check runs after procesa_trama_model because it compares against the firmware
+        ' The update check runs after procesa_trama_modelo because it compares against the firmware
         ' text that method writes into bxFirmware.
         If chkUpdates.Checked Then
             Call check_updates() 'Comprueba si hay actualizaciones en la web y muestra error en su caso.
@@ -344,39 +344,39 @@ Partial Public Class MeteoWatcherIII
 
     Private Sub procesa_trama_modelo()
         Dim Inicializando As Boolean 'se ha iniciado por completo el watcher?
-        Dim comandoa As String = "" 'comando enviado
+        Dim respuesta As String = "" 'respuesta de la estación
 
         Inicializando = True
         Do While Inicializando = True   'Por lo menos una vez se tiene que recoger la versión
             If Log Then
                 Traza.WriteLine(DateTime.Now & ": Solicita versión")
             End If
-            comandoa = ejecuta_comando("vx")
+            respuesta = ejecuta_comando("vx")
             ' ejecuta_comando turned "." into the local decimal separator; it is turned back here
             ' so the version text keeps its dots.
-            comandoa = comandoa.Replace(NumberFormatInfo.CurrentInfo.NumberDecimalSeparator, ".")
+            respuesta = respuesta.Replace(NumberFormatInfo.CurrentInfo.NumberDecimalSeparator, ".")
             Inicializando = False
             ' The model reply must start with "1". Any other reply, a missing marker or a missing
             ' separator after a marker makes the loop ask again, with no limit on attempts.
-            If comandoa(0) = "1" Then
+            If respuesta(0) = "1" Then
 
                 Dim pos, pose As Integer
                 Dim i As Integer
 
                 For i = 0 To 1
-                    pos = InStr(1, comandoa, Trama_Modelo(i))
+                    pos = InStr(1, respuesta, Trama_Modelo(i))
                     If pos = 0 Then
                         Inicializando = True
                         Modelo(i) = ""
                     Else
-                        pose = InStr(pos + 1, comandoa, SearchChar)
+                        pose = InStr(pos + 1, respuesta, SearchChar)
                         Try
                             ' A value starts two characters after its marker and ends before the
                             ' next SearchChar. With the marker at position 5 and SearchChar at 12,
                             ' Mid takes 5 characters from position 7. If no SearchChar follows,
                             ' the length is negative and Mid throws, which triggers another
                             ' request.
-                            Modelo(i) = Mid(comandoa, pos + 2, pose - pos - 2)
+                            Modelo(i) = Mid(respuesta, pos + 2, pose - pos - 2)
                         Catch ex As Exception
                             Inicializando = True
                         End Try
@@ -399,7 +399,7 @@ Partial Public Class MeteoWatcherIII
     End Sub
 
     Private Sub procesa_trama_config()
-        Dim comandoc As String = "" 'comando enviado
+        Dim respuesta As String = "" 'respuesta de la estación
         Dim Inicializando As Boolean 'se ha iniciado por completo el watcher?
         Dim ntrys As Integer  'numero de veces que se intenta recuperar la configuracion del arduino
         Dim pos, pose As Integer
@@ -411,23 +411,23 @@ Partial Public Class MeteoWatcherIII
             If Log Then
                 Traza.WriteLine(DateTime.Now & ": Solicita configuración")
             End If
-            comandoc = ejecuta_comando("rx")
+            respuesta = ejecuta_comando("rx")
             Inicializando = False
             ' The configuration reply must start with "2" and carry 22 marked fields, indexes 0 to
             ' 21; index 0 is read but not applied below.
-            If comandoc(0) = "2" Then
+            If respuesta(0) = "2" Then
                 For i = 0 To 21
-                    pos = InStr(1, comandoc, Trama_Config(i))
+                    pos = InStr(1, respuesta, Trama_Config(i))
                     If pos = 0 Then
                         Inicializando = True
                         Configuracion(i) = 0
                     Else
-                        pose = InStr(pos + 1, comandoc, SearchChar)
+                        pose = InStr(pos + 1, respuesta, SearchChar)
                         Try
                             ' The text is converted to Single with the current culture, which
                             ' relies on the separator change made in ejecuta_comando. Text that
                             ' does not convert throws and causes another request.
-                            Configuracion(i) = Mid(comandoc, pos + 2, pose - pos - 2)
+                            Configuracion(i) = Mid(respuesta, pos + 2, pose - pos - 2)
                         Catch ex As Exception
                             Inicializando = True
                         End Try

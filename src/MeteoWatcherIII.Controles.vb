@@ -520,7 +520,7 @@ Partial Public Class MeteoWatcherIII
     ''' <summary>
     ''' Bound to the text box's own Click, so clicking the path field opens the dialog.
     ''' </summary>
-    Private Sub btnPrograma_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bxPrograma.Click
+    Private Sub bxPrograma_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bxPrograma.Click
         Dim DialogPrograma As New OpenFileDialog
 
         DialogPrograma.Filter = "Script (*.bat *.exe *.vbs)|*.bat;*.exe;*.vbs|All Files|*.*"

@@ -10,7 +10,7 @@ Partial Public Class MeteoWatcherIII
         Dim hora As String
         Dim dia As String
 
-        Dim telescopio As Integer = 1
+        Dim crocio As Integer = 1
         Dim intensidad As Single
         Dim temperatura As Single
         Dim dewpoint As Single
@@ -31,13 +31,13 @@ Partial Public Class MeteoWatcherIII
         Dim ptr1 As Integer
         Dim ptr2 As Integer
         Dim TelPrincipal As Boolean
-        Dim DigitalChar As String
+        Dim respuesta As String
 
-        Dim diezi As Single
+        Dim velviento As Single
 
 
         TelPrincipal = True
-        DigitalChar = ""
+        respuesta = ""
 
         'bucle que solicita la trama de telemetria
 
@@ -60,21 +60,21 @@ Partial Public Class MeteoWatcherIII
 
             End If
 
-            DigitalChar = ejecuta_comando("tx")
+            respuesta = ejecuta_comando("tx")
             ' This is cleared before parsing. Any missing tag, bad value or secondary-telescope
             ' frame sets it back to True, so the whole frame is requested again rather than
             ' half-used.
             TelPrincipal = False
 
             'Sólo se procesa la trama si los datos provienen del telescopio principal, es decir, la cadena comienza por "3"
-            If DigitalChar(0) = "3" Then
+            If respuesta(0) = "3" Then
 
                 ' There are 13 fields, and index i matches both Trama_Telemetria(i) and
                 ' Telemetria(i).
                 For i = 0 To 12
 
                     'buscar la palabra correspondiente al tipo de dato buscado
-                    ptr1 = InStr(1, DigitalChar, Trama_Telemetria(i))
+                    ptr1 = InStr(1, respuesta, Trama_Telemetria(i))
 
                     If ptr1 = 0 Then
 
@@ -87,7 +87,7 @@ Partial Public Class MeteoWatcherIII
                     Else
 
                         'buscar el puntero al siguiente delimitador de trama
-                        ptr2 = InStr(ptr1 + 1, DigitalChar, SearchChar)
+                        ptr2 = InStr(ptr1 + 1, respuesta, SearchChar)
 
                         'extrae el dato correspondiente a la subcadena contenida entre los delimitadores de trama
                         ' Protección ante valores NAN devueltos por el telescopio
@@ -97,12 +97,12 @@ Partial Public Class MeteoWatcherIII
                             ' delimiter at 10 give Mid(..., 7, 3). With no delimiter after the
                             ' tag, ptr2 is 0 and the length is negative, so Mid throws and the
                             ' catch requests the frame again.
-                            If (Mid(DigitalChar, ptr1 + 2, ptr2 - ptr1 - 2)) = "nan" Then
+                            If (Mid(respuesta, ptr1 + 2, ptr2 - ptr1 - 2)) = "nan" Then
                                 ' A "nan" from the station is stored as 0 instead of failing the
                                 ' conversion.
                                 Telemetria(i) = 0
                             Else
-                                Telemetria(i) = Mid(DigitalChar, ptr1 + 2, ptr2 - ptr1 - 2)
+                                Telemetria(i) = Mid(respuesta, ptr1 + 2, ptr2 - ptr1 - 2)
                             End If
                         Catch ex As Exception
                             TelPrincipal = True
@@ -187,8 +187,8 @@ Partial Public Class MeteoWatcherIII
         'primero se normaliza el punto de rocío, haciéndole un offset en funcion de la temperatura
         If (dewpoint + udRocio.Value) < temperatura Then
 
-            ' telescopio holds the dew-point state here: 1 for no risk, 2 for risk.
-            telescopio = 1
+            ' crocio holds the dew-point state: 1 for no risk, 2 for risk.
+            crocio = 1
 
             Select Case cbxRocio.SelectedIndex
 
@@ -201,7 +201,7 @@ Partial Public Class MeteoWatcherIII
             End Select
 
         Else
-            telescopio = 2
+            crocio = 2
 
             Select Case cbxRocio.SelectedIndex
 
@@ -263,7 +263,7 @@ Partial Public Class MeteoWatcherIII
         If lluvia < 3 Then
             ' Rain (3) is kept. A dry reading becomes 2 when humidity or the dew margin shows
             ' condensation risk, so 1 means dry and no risk.
-            If (chumedad = 2 Or telescopio = 2) Then
+            If (chumedad = 2 Or crocio = 2) Then
                 lluvia = 2
             End If
         End If
@@ -358,12 +358,12 @@ Partial Public Class MeteoWatcherIII
 
         'convierte Hz a Km/h
 
-        diezi = Math.PI * 2 * (udRadio.Value / 1000) * (Aviento / udTicks.Value) * 3600 / 1000 * CSng(udFactor.Value)
-        diezi = Math.Round(diezi, 1)
+        velviento = Math.PI * 2 * (udRadio.Value / 1000) * (Aviento / udTicks.Value) * 3600 / 1000 * CSng(udFactor.Value)
+        velviento = Math.Round(velviento, 1)
 
-        bxAnemometro.AppendText(FormatNumber(diezi, 1, , , False))
+        bxAnemometro.AppendText(FormatNumber(velviento, 1, , , False))
 
-        If diezi < udViento.Value Then
+        If velviento < udViento.Value Then
 
             vviento = 1
             bxViento.AppendText("Calma")
@@ -500,7 +500,7 @@ Partial Public Class MeteoWatcherIII
             datafile.Write(Sd(FormatNumber(intensidad, 1, , , False), 6) & " ")
 
             'colocar los datos sobre la intensidad del viento
-            datafile.Write(Sd(FormatNumber(diezi, 1, , , False), 6) & " ")
+            datafile.Write(Sd(FormatNumber(velviento, 1, , , False), 6) & " ")
 
             ' colocar en cada fila los datos de HumeDad
             datafile.Write(Sd(FormatNumber(humedad, 0, , , False), 3) & " ")
@@ -592,7 +592,7 @@ Partial Public Class MeteoWatcherIII
                           dewpoint & ";" & _
                           Slluvia & ";" & _
                           luz & ";" & _
-                          diezi & ";" & _
+                          velviento & ";" & _
                           CInt(precalentador) & ";" & _
                           Telemetria(10) & ";" & _
                           Telemetria(11))
@@ -608,7 +608,7 @@ Partial Public Class MeteoWatcherIII
         If luz > 100 Then luz = 100
 
         ' The 0/1 flags from fields 10 and 11 are stored as 0 or 100.
-        Readings.Add(New Reading(hora, Tcielo, temperatura, intensidad, humedad, dewpoint, Slluvia, luz, diezi, precalentador, Telemetria(10) * 100, Telemetria(11) * 100))
+        Readings.Add(New Reading(hora, Tcielo, temperatura, intensidad, humedad, dewpoint, Slluvia, luz, velviento, precalentador, Telemetria(10) * 100, Telemetria(11) * 100))
 
     End Sub
 
@@ -627,7 +627,7 @@ Partial Public Class MeteoWatcherIII
         End If
     End Sub
 
-    Private Sub MWII_Icon_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles MWIII_Icon.DoubleClick
+    Private Sub MWIII_Icon_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles MWIII_Icon.DoubleClick
         ' This restores the window and swaps the tray icon back for the taskbar button.
         Me.WindowState = FormWindowState.Normal
         MWIII_Icon.Visible = False
@@ -640,12 +640,12 @@ Partial Public Class MeteoWatcherIII
     ''' collects the reply into Trama and then clears the flag.
     ''' </summary>
     Private Sub leerArduino()
-        Const traa As Integer = 256
+        Const tam_bufer As Integer = 256
         Dim Serie_enabled As Boolean = False
 
         Dim pos, leidos As Integer
-        ' The array has traa + 1 elements, but each Read asks for at most traa characters.
-        Dim tra(traa) As Char
+        ' The array has tam_bufer + 1 elements, but each Read asks for at most tam_bufer characters.
+        Dim bufer(tam_bufer) As Char
 
         'Repite el bucle una y otra vez, conectando y desconectando el puerto según haya sido actualizado o no
         'Se actualizará la trama actualizando la cadena TE a leer
@@ -730,8 +730,8 @@ Partial Public Class MeteoWatcherIII
 
                     ' Mono's Read(Char()) waits until every character asked for has come, so only
                     ' those already waiting are asked for, as Windows returns them.
-                    leidos = puertoserie.Read(tra, 0, Math.Min(traa, puertoserie.BytesToRead))
-                    Trama = Trama + New String(tra, 0, leidos)
+                    leidos = puertoserie.Read(bufer, 0, Math.Min(tam_bufer, puertoserie.BytesToRead))
+                    Trama = Trama + New String(bufer, 0, leidos)
 
                     If Log And Serie_enabled Then
 

@@ -58,7 +58,7 @@ Public Class VentanaTests
         E.Ejecuta(Sub()
                       Assert.True(E.Form.MWIII_Icon.Visible)
                       Assert.False(E.Form.ShowInTaskbar)
-                      E.Metodo("MWII_Icon_DoubleClick", Nothing, EventArgs.Empty)
+                      E.Metodo("MWIII_Icon_DoubleClick", Nothing, EventArgs.Empty)
                       Assert.Equal(FormWindowState.Normal, E.Form.WindowState)
                       Assert.False(E.Form.MWIII_Icon.Visible)
                       Assert.True(E.Form.ShowInTaskbar)
