@@ -17,11 +17,10 @@ Partial Public Class MeteoWatcherIII
 
         Dim newport As Integer
 
-        Dim val As String
         Dim oldport As Integer
 
         If ini.ReadValue("ComPort", "ComPort") <> "" Then
-            oldport = CType(ini.ReadValue("ComPort", "ComPort"), Integer)
+            oldport = ini.ReadValue("ComPort", "ComPort")
         Else
             ' With no ComPort key stored, COM1 is taken as the current port.
             oldport = 1
@@ -31,59 +30,57 @@ Partial Public Class MeteoWatcherIII
         ' The port must be present right now. Otherwise the combo is put back to the stored port
         ' and nothing else is saved.
         If Not existeportcom(newport) Then
-            MsgBox("El puerto COM" & CType(newport, String) & " no existe")
-            If Log Then Traza.WriteLine(CType(DateTime.Now, String) & ": El puerto COM" & CType(newport, String) & " no existe")
+            MsgBox("El puerto COM" & newport & " no existe")
+            If Log Then Traza.WriteLine(DateTime.Now & ": El puerto COM" & newport & " no existe")
             cbxCOM.SelectedIndex = oldport - 1
             Exit Sub
         Else
             ' End terminates the application at once. Nothing after it in this handler runs, so
             ' other edits on the form are lost unless saved again after restarting.
             If oldport <> newport Then
-                ini.WriteValue("ComPort", "ComPort", CType(newport, String))
+                ini.WriteValue("ComPort", "ComPort", newport)
                 MsgBox("Ha cambiado el puerto de comunicaciones. Es necesario reininiar Meteo Watcher")
                 End
             End If
         End If
 
         ' Configuramos humedad
-        If CType(config.humedad, Decimal) <> udHumedad.Value Then
+        If config.humedad <> udHumedad.Value Then
             ' Each threshold is sent only when it differs from the value held in config. Unchanged
             ' fields send no command.
-            ejecuta_comando("sh" & CType(udHumedad.Value, String) & "x")
+            ejecuta_comando("sh" & udHumedad.Value & "x")
         End If
 
         ' Configuramos rocio
         If config.dif_rocio <> udRocio.Value Then
-            val = CType(udRocio.Value, String)
-            ejecuta_comando("sr" & val & "x")
+            ejecuta_comando("sr" & udRocio.Value & "x")
         End If
 
         ' Configuramos lluvia
-        If CType(config.lluvia, Decimal) <> udLluvia.Value Then
-            ejecuta_comando("sa" & CType(udLluvia.Value, String) & "x")
+        If config.lluvia <> udLluvia.Value Then
+            ejecuta_comando("sa" & udLluvia.Value & "x")
         End If
 
         ' Configuramos luz
         If config.luz <> udLuz.Value Then
-            ejecuta_comando("sl" & CType(udLuz.Value, String) & "x")
+            ejecuta_comando("sl" & udLuz.Value & "x")
         End If
 
         ' Configuramos cielo
         If config.cielo <> udNubes.Value Then
-            val = CType(udNubes.Value, String)
-            ejecuta_comando("sc" & val & "x")
+            ejecuta_comando("sc" & udNubes.Value & "x")
         End If
 
         ' Configuramos viento
         ' Cálculo de nuds
 
-        Dim nuds As Single = CType(Math.Round(CDbl(udViento.Value * udTicks.Value) / (2 * Math.PI * CDbl(udRadio.Value / 1000) * 3600 / 1000 * CDbl(udFactor.Value)), 2), Single)
+        Dim nuds As Single = Math.Round(udViento.Value * udTicks.Value / (2 * Math.PI * (udRadio.Value / 1000) * 3600 / 1000 * udFactor.Value), 2)
         ' Worked example: viento 20, ticks 1, radio 50, factor 1 gives 20 / (2π · 0.05 · 3.6 · 1)
         ' = 20 / 1.131 = 17.68. The /1000 on the radius and the 3600/1000 turn millimetres and
         ' hours into metres and seconds. A zero radius or factor divides by zero as Double, giving
         ' an infinite value rather than an exception.
         If config.viento <> udViento.Value Then
-            ejecuta_comando("sg" & CType(nuds, String) & "x")
+            ejecuta_comando("sg" & nuds & "x")
         End If
 
         ' Configuramos el calentador
@@ -93,38 +90,38 @@ Partial Public Class MeteoWatcherIII
             ejecuta_comando("ae" & CType(chkCalentador.Checked, Integer) & "x")
         End If
 
-        If CType(config.infcalentador, Decimal) <> udInfCalentador.Value Then
-            ' Decimal to Single to Integer rounds half to even, so 2.5 is sent as 2 and 3.5 as 4.
-            ejecuta_comando("se" & CType(CType(udInfCalentador.Value, Single), Integer) & "x")
+        If config.infcalentador <> udInfCalentador.Value Then
+            ' Decimal to Integer rounds half to even, so 2.5 is sent as 2 and 3.5 as 4.
+            ejecuta_comando("se" & CType(udInfCalentador.Value, Integer) & "x")
         End If
 
         ' El supinferior del calentador debe ser 100
         If config.supcalentador <> 100 Then
-            ejecuta_comando("sf" & CType(100, String) & "x")
+            ejecuta_comando("sf" & 100 & "x")
         End If
 
         ' Capacidad 20 litros por m2 (10 m3)
         If config.maxlluvia <> 20 Then
-            ejecuta_comando("sk" & CType(20, String) & "x")
+            ejecuta_comando("sk" & 20 & "x")
         End If
 
         ' Configuramos luz
-        If CType(config.cluz, Decimal) <> udCalibreLDR.Value Then
-            ejecuta_comando("sb" & CType(udCalibreLDR.Value, String) & "x")
+        If config.cluz <> udCalibreLDR.Value Then
+            ejecuta_comando("sb" & udCalibreLDR.Value & "x")
         End If
 
         '' Guardando configuración resto
         ' Tema Anemometro
-        ini.WriteValue("Anemometro", "Ticks", CType(udTicks.Value, String))
-        ini.WriteValue("Anemometro", "Radio", CType(udRadio.Value, String))
-        ini.WriteValue("Anemometro", "Factor", CType(udFactor.Value, String))
+        ini.WriteValue("Anemometro", "Ticks", udTicks.Value)
+        ini.WriteValue("Anemometro", "Radio", udRadio.Value)
+        ini.WriteValue("Anemometro", "Factor", udFactor.Value)
 
         ' Tema Calentador
-        ini.WriteValue("Calentador", "Porcentaje", CType(udInfCalentador.Value, String))
+        ini.WriteValue("Calentador", "Porcentaje", udInfCalentador.Value)
 
         ' Tema Traza
         If chkTraza.Checked Then
-            ini.WriteValue("Traza", "Traza", CType(True, String))
+            ini.WriteValue("Traza", "Traza", True)
             If Traza Is Nothing Then
                 LogName = String.Format("{0}\MeteoWatcherIII-{1}.log", Path, FechaHora)
                 ' The log is opened in append mode, so reopening it adds to the same file.
@@ -134,7 +131,7 @@ Partial Public Class MeteoWatcherIII
             End If
             Log = True
         Else
-            ini.WriteValue("Traza", "Traza", CType(False, String))
+            ini.WriteValue("Traza", "Traza", False)
             If Not Traza Is Nothing Then
                 Traza.Close()
                 Traza = Nothing
@@ -143,7 +140,7 @@ Partial Public Class MeteoWatcherIII
         End If
 
         If chkCSV.Checked Then
-            ini.WriteValue("Traza", "CSV", CType(True, String))
+            ini.WriteValue("Traza", "CSV", True)
             If csv Is Nothing Then
                 CsvName = String.Format("{0}\MeteoWatcherIII-{1}.csv", Path, Fecha)
                 ' FileShare.Read, Windows' default: Mono's for a writer is None, which keeps Carga out.
@@ -156,7 +153,7 @@ Partial Public Class MeteoWatcherIII
             Readings.Clear()
             Grafico.Carga(CsvName, Readings, Muestras)
         Else
-            ini.WriteValue("Traza", "CSV", CType(False, String))
+            ini.WriteValue("Traza", "CSV", False)
             If Not csv Is Nothing Then
                 csv.Close()
                 csv = Nothing
@@ -167,24 +164,24 @@ Partial Public Class MeteoWatcherIII
         ' Tema Windows
         Try
             If chkRun.Checked Then
-                ini.WriteValue("Windows", "Run", CType(True, String))
+                ini.WriteValue("Windows", "Run", True)
                 ' The HKCU entry is written first, so it stays set even if the HKLM write below
                 ' fails. That write usually needs administrator rights, and its failure is only
                 ' logged.
                 My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\Microsoft\Windows\CurrentVersion\Run", "MeteoWatcherIII", Application.ExecutablePath)
                 My.Computer.Registry.SetValue("HKEY_LOCAL_MACHINE\Software\Wow6432Node\Microsoft\Windows\CurrentVersion\Run", "MeteoWatcherIII", Application.ExecutablePath)
             Else
-                ini.WriteValue("Windows", "Run", CType(False, String))
+                ini.WriteValue("Windows", "Run", False)
                 ' Disabling leaves an empty value under Run rather than deleting it.
                 My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\Microsoft\Windows\CurrentVersion\Run", "MeteoWatcherIII", "")
                 My.Computer.Registry.SetValue("HKEY_LOCAL_MACHINE\Software\Wow6432Node\Microsoft\Windows\CurrentVersion\Run", "MeteoWatcherIII", "")
             End If
         Catch ex As Exception
-            If Log Then Traza.WriteLine(CType(DateTime.Now, String) & ": Error modificando el Registro de Windows")
+            If Log Then Traza.WriteLine(DateTime.Now & ": Error modificando el Registro de Windows")
         End Try
 
         If chkMini.Checked Then
-            ini.WriteValue("Windows", "Mini", CType(True, String))
+            ini.WriteValue("Windows", "Mini", True)
             WindowState = FormWindowState.Minimized
             MWIII_Icon.Icon = My.Resources.Meteo_Green
             MWIII_Icon.Visible = True
@@ -195,18 +192,18 @@ Partial Public Class MeteoWatcherIII
             MWIII_Icon.ShowBalloonTip(30000)
             ShowInTaskbar = False
         Else
-            ini.WriteValue("Windows", "Mini", CType(False, String))
+            ini.WriteValue("Windows", "Mini", False)
         End If
-        If Log Then Traza.WriteLine(CType(DateTime.Now, String) & ": Terminada reconfiguracion de parametros")
+        If Log Then Traza.WriteLine(DateTime.Now & ": Terminada reconfiguracion de parametros")
         Pestañas.SelectedTab = Watcher
     End Sub
 
     Private Sub btnResetConfig_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnResetConfig.Click
-        If Log Then Traza.WriteLine(CType(DateTime.Now, String) & ": Solicita reset de configuración")
+        If Log Then Traza.WriteLine(DateTime.Now & ": Solicita reset de configuración")
         ' Any later code sees the response only through procesa_trama_config, which is called
         ' straight after the reset command.
         ejecuta_comando("ex")
-        If Log Then Traza.WriteLine(CType(DateTime.Now, String) & ": Solicita configuración")
+        If Log Then Traza.WriteLine(DateTime.Now & ": Solicita configuración")
         procesa_trama_config()
     End Sub
 
@@ -214,7 +211,7 @@ Partial Public Class MeteoWatcherIII
         Dim sPuerto As String
         ' Under Mono, PortName "COMn" opens the device file COMn in the working folder, so that
         ' file counts as the port. On Windows no such file exists.
-        Dim exists As Boolean = File.Exists("COM" & CType(port, String))
+        Dim exists As Boolean = File.Exists("COM" & port)
         Dim ports As String()
         Dim i As Integer
 
@@ -224,9 +221,9 @@ Partial Public Class MeteoWatcherIII
             sPuerto = ports(i)
             ' String.Compare with no options is case-sensitive, so only the exact form "COM" plus
             ' the number matches.
-            If String.Compare(sPuerto, "COM" & CType(port, String)) = 0 Then
+            If String.Compare(sPuerto, "COM" & port) = 0 Then
                 exists = True
-                If Log Then Traza.WriteLine(CType(DateTime.Now, String) & ": Existe COM" & CType(port, String))
+                If Log Then Traza.WriteLine(DateTime.Now & ": Existe COM" & port)
             End If
         Next
         Return exists
@@ -237,37 +234,37 @@ Partial Public Class MeteoWatcherIII
 
         ' Configuramos auto reset
         If CType(config.modo_auto, Int32) * -1 <> cbxAuto.SelectedIndex Then
-            ejecuta_comando("ar" & CType(cbxAuto.SelectedIndex, String) & "x")
+            ejecuta_comando("ar" & cbxAuto.SelectedIndex & "x")
         End If
 
         ' Salvamos las alertas
         If CType(config.s_cielo, Int32) * -1 <> cbxNubes.SelectedIndex Then
-            ejecuta_comando("ac" & CType(cbxNubes.SelectedIndex, String) & "x")
+            ejecuta_comando("ac" & cbxNubes.SelectedIndex & "x")
         End If
 
         If CType(config.s_lluvia, Int32) * -1 <> cbxLluvia.SelectedIndex Then
-            ejecuta_comando("aa" & CType(cbxLluvia.SelectedIndex, String) & "x")
+            ejecuta_comando("aa" & cbxLluvia.SelectedIndex & "x")
         End If
 
         If CType(config.s_luz, Int32) * -1 <> cbxLuz.SelectedIndex Then
-            ejecuta_comando("al" & CType(cbxLuz.SelectedIndex, String) & "x")
+            ejecuta_comando("al" & cbxLuz.SelectedIndex & "x")
         End If
 
         If CType(config.s_humedad, Int32) * -1 <> cbxHumedad.SelectedIndex Then
-            ejecuta_comando("ah" & CType(cbxHumedad.SelectedIndex, String) & "x")
+            ejecuta_comando("ah" & cbxHumedad.SelectedIndex & "x")
         End If
 
         If CType(config.s_dif_rocio, Int32) * -1 <> cbxRocio.SelectedIndex Then
-            ejecuta_comando("ad" & CType(cbxRocio.SelectedIndex, String) & "x")
+            ejecuta_comando("ad" & cbxRocio.SelectedIndex & "x")
         End If
 
         If CType(config.s_anemometro, Int32) * -1 <> cbxViento.SelectedIndex Then
-            ejecuta_comando("ag" & CType(cbxViento.SelectedIndex, String) & "x")
+            ejecuta_comando("ag" & cbxViento.SelectedIndex & "x")
         End If
 
         ' Configuramos el rele
-        If CType(config.rearme, Decimal) <> udRearme.Value Then
-            ejecuta_comando("st" & CType(udRearme.Value, String) & "x")
+        If config.rearme <> udRearme.Value Then
+            ejecuta_comando("st" & udRearme.Value & "x")
         End If
 
         If config.use_rele <> chkRele.Checked Then
@@ -284,32 +281,32 @@ Partial Public Class MeteoWatcherIII
                 Pestañas.SelectedTab = Alertas
                 Exit Sub
             End If
-            ini.WriteValue("Alerta", "Ejecutar", CType(True, String))
+            ini.WriteValue("Alerta", "Ejecutar", True)
             ini.WriteValue("Alerta", "Programa", bxPrograma.Text)
-            If CType(config.retardo, Decimal) <> udRetardo.Value Then
-                ejecuta_comando("sp" & CType(udRetardo.Value, String) & "x")
+            If config.retardo <> udRetardo.Value Then
+                ejecuta_comando("sp" & udRetardo.Value & "x")
             End If
         Else
-            ini.WriteValue("Alerta", "Ejecutar", CType(False, String))
+            ini.WriteValue("Alerta", "Ejecutar", False)
             ' With no external program, the delay is forced to 0 and sent every time, even if it
             ' is already 0.
             udRetardo.Value = 0
-            ejecuta_comando("sp" & CType(udRetardo.Value, String) & "x")
+            ejecuta_comando("sp" & udRetardo.Value & "x")
         End If
 
         If chkSendMail.Checked Then
-            ini.WriteValue("Alerta", "SendMail", CType(True, String))
+            ini.WriteValue("Alerta", "SendMail", True)
         Else
-            ini.WriteValue("Alerta", "SendMail", CType(False, String))
+            ini.WriteValue("Alerta", "SendMail", False)
         End If
 
         If chkUpdates.Checked Then
-            ini.WriteValue("Alerta", "Updates", CType(True, String))
+            ini.WriteValue("Alerta", "Updates", True)
         Else
-            ini.WriteValue("Alerta", "Updates", CType(False, String))
+            ini.WriteValue("Alerta", "Updates", False)
         End If
 
-        If Log Then Traza.WriteLine(CType(DateTime.Now, String) & ": Terminada reconfiguracion de alertas")
+        If Log Then Traza.WriteLine(DateTime.Now & ": Terminada reconfiguracion de alertas")
         Pestañas.SelectedTab = Watcher
     End Sub
 
@@ -329,7 +326,7 @@ Partial Public Class MeteoWatcherIII
 
 
 
-        If Log Then Traza.WriteLine(CType(DateTime.Now, String) & ": Terminada configuracion de eMail")
+        If Log Then Traza.WriteLine(DateTime.Now & ": Terminada configuracion de eMail")
         Pestañas.SelectedTab = Watcher
     End Sub
 
@@ -344,7 +341,7 @@ Partial Public Class MeteoWatcherIII
             message.Body = "Esto es una prueba."
             smtpc = New SmtpClient(bxServerSMTP.Text)
             ' Non-numeric port text throws here and ends in the generic error box.
-            smtpc.Port = CType(bxPuertoSMTP.Text, Integer)
+            smtpc.Port = bxPuertoSMTP.Text
             smtpc.Credentials = New System.Net.NetworkCredential(bxUsername.Text, bxPassword.Text)
             ' With EnableSsl the SmtpClient uses STARTTLS on the given port, so the server must
             ' offer it.
@@ -377,14 +374,14 @@ Partial Public Class MeteoWatcherIII
             message.Subject = bxObservatorio.Text & " - Meteo Watcher III"
             message.Body = Texto
             smtpc = New SmtpClient(bxServerSMTP.Text)
-            smtpc.Port = CType(bxPuertoSMTP.Text, Integer)
+            smtpc.Port = bxPuertoSMTP.Text
             smtpc.Credentials = New System.Net.NetworkCredential(bxUsername.Text, bxPassword.Text)
             smtpc.EnableSsl = True
             smtpc.Send(message)
             smtpc.Dispose()
             message.Dispose()
         Catch ex As Exception
-            If Log Then Traza.WriteLine(CType(DateTime.Now, String) & ": No se ha podido enviar el correo. Mensaje: " & ex.Message)
+            If Log Then Traza.WriteLine(DateTime.Now & ": No se ha podido enviar el correo. Mensaje: " & ex.Message)
             Exit Sub
         End Try
 
@@ -394,69 +391,69 @@ Partial Public Class MeteoWatcherIII
         Dim ini As IniFile = New IniFile(CfgPath)
 
         If chkTCielo.Checked Then
-            ini.WriteValue("Grafica", "TCielo", CType(True, String))
+            ini.WriteValue("Grafica", "TCielo", True)
         Else
-            ini.WriteValue("Grafica", "TCielo", CType(False, String))
+            ini.WriteValue("Grafica", "TCielo", False)
         End If
 
         If chkTAmbiente.Checked Then
-            ini.WriteValue("Grafica", "TAmbiente", CType(True, String))
+            ini.WriteValue("Grafica", "TAmbiente", True)
         Else
-            ini.WriteValue("Grafica", "TAmbiente", CType(False, String))
+            ini.WriteValue("Grafica", "TAmbiente", False)
         End If
 
         If chkTCaja.Checked Then
-            ini.WriteValue("Grafica", "TCaja", CType(True, String))
+            ini.WriteValue("Grafica", "TCaja", True)
         Else
-            ini.WriteValue("Grafica", "TCaja", CType(False, String))
+            ini.WriteValue("Grafica", "TCaja", False)
         End If
 
         If chkHumedad.Checked Then
-            ini.WriteValue("Grafica", "Humedad", CType(True, String))
+            ini.WriteValue("Grafica", "Humedad", True)
         Else
-            ini.WriteValue("Grafica", "Humedad", CType(False, String))
+            ini.WriteValue("Grafica", "Humedad", False)
         End If
 
         If chkRocio.Checked Then
-            ini.WriteValue("Grafica", "Rocio", CType(True, String))
+            ini.WriteValue("Grafica", "Rocio", True)
         Else
-            ini.WriteValue("Grafica", "Rocio", CType(False, String))
+            ini.WriteValue("Grafica", "Rocio", False)
         End If
 
         If chkLluvia.Checked Then
-            ini.WriteValue("Grafica", "Lluvia", CType(True, String))
+            ini.WriteValue("Grafica", "Lluvia", True)
         Else
-            ini.WriteValue("Grafica", "Lluvia", CType(False, String))
+            ini.WriteValue("Grafica", "Lluvia", False)
         End If
 
         If chkLuz.Checked Then
-            ini.WriteValue("Grafica", "Luz", CType(True, String))
+            ini.WriteValue("Grafica", "Luz", True)
         Else
-            ini.WriteValue("Grafica", "Luz", CType(False, String))
+            ini.WriteValue("Grafica", "Luz", False)
         End If
 
         If chkViento.Checked Then
-            ini.WriteValue("Grafica", "Viento", CType(True, String))
+            ini.WriteValue("Grafica", "Viento", True)
         Else
-            ini.WriteValue("Grafica", "Viento", CType(False, String))
+            ini.WriteValue("Grafica", "Viento", False)
         End If
 
         If chkGrCalentador.Checked Then
-            ini.WriteValue("Grafica", "Calentador", CType(True, String))
+            ini.WriteValue("Grafica", "Calentador", True)
         Else
-            ini.WriteValue("Grafica", "Calentador", CType(False, String))
+            ini.WriteValue("Grafica", "Calentador", False)
         End If
 
         If chkDisparoRele.Checked Then
-            ini.WriteValue("Grafica", "Rele", CType(True, String))
+            ini.WriteValue("Grafica", "Rele", True)
         Else
-            ini.WriteValue("Grafica", "Rele", CType(False, String))
+            ini.WriteValue("Grafica", "Rele", False)
         End If
 
         If chkProgExterno.Checked Then
-            ini.WriteValue("Grafica", "Externo", CType(True, String))
+            ini.WriteValue("Grafica", "Externo", True)
         Else
-            ini.WriteValue("Grafica", "Externo", CType(False, String))
+            ini.WriteValue("Grafica", "Externo", False)
         End If
 
         Pestañas.SelectedTab = Watcher
@@ -505,14 +502,14 @@ Partial Public Class MeteoWatcherIII
         Dim shell As Object
         Try
             shell = CreateObject("WScript.Shell")
-            If Log Then Traza.WriteLine(CType(DateTime.Now, String) & ": Inicio ejecución " & bxPrograma.Text)
+            If Log Then Traza.WriteLine(DateTime.Now & ": Inicio ejecución " & bxPrograma.Text)
             ' The path is wrapped in quotes so spaces survive. Window style 1 shows the window
             ' normally, and True makes Run wait, blocking this thread until the program exits.
             shell.run("""" & bxPrograma.Text & """", 1, True)
-            If Log Then Traza.WriteLine(CType(DateTime.Now, String) & ": Finaliza ejecución " & bxPrograma.Text)
+            If Log Then Traza.WriteLine(DateTime.Now & ": Finaliza ejecución " & bxPrograma.Text)
             Return True
         Catch e As Exception
-            If Log Then Traza.WriteLine(CType(DateTime.Now, String) & ": No se ha podido ejecutar " & bxPrograma.Text & ". Mensaje: " & e.Message)
+            If Log Then Traza.WriteLine(DateTime.Now & ": No se ha podido ejecutar " & bxPrograma.Text & ". Mensaje: " & e.Message)
             Return False
         End Try
     End Function
@@ -592,19 +589,17 @@ Partial Public Class MeteoWatcherIII
     ''' Bound to both Scroll and ValueChanged, so one slider move can send the "h" command twice.
     ''' </summary>
     Private Sub tbCalentador_ValueChanged(sender As System.Object, e As System.EventArgs) Handles tbCalentador.Scroll, tbCalentador.ValueChanged
-        Dim value As Integer
-        value = tbCalentador.Value
         ' Any value above 0 counts as on. Only 0 turns the heater off.
         If tbCalentador.Value > 0 Then
             lbCalentador.Text = "On"
             lbCalentador.BackColor = System.Drawing.Color.LightCoral
-            If Log Then Traza.WriteLine(CType(DateTime.Now, String) & ": Encendido calentador al " & CType(tbCalentador.Value, String) & "%")
+            If Log Then Traza.WriteLine(DateTime.Now & ": Encendido calentador al " & tbCalentador.Value & "%")
         Else
             lbCalentador.Text = "Off"
             lbCalentador.BackColor = SystemColors.Control
-            If Log Then Traza.WriteLine(CType(DateTime.Now, String) & ": Apagado calentador")
+            If Log Then Traza.WriteLine(DateTime.Now & ": Apagado calentador")
         End If
-        lblCalentador.Text = String.Format(CType(tbCalentador.Value, String), "###") & "%"
-        ejecuta_comando("h" & CType(value, String) & "x")
+        lblCalentador.Text = tbCalentador.Value & "%"
+        ejecuta_comando("h" & tbCalentador.Value & "x")
         End Sub
 End Class
