@@ -11,7 +11,6 @@ Public Class Dibuja_Grafico
         'Carga los datos del fichero csv en Readings
         Dim vDebugger As Integer = 0
         Dim FieldData As String()
-        Dim Tiempos As String
 
         Dim Read_Data(10) As Single
         Dim Read_Time As String
@@ -33,31 +32,29 @@ Public Class Dibuja_Grafico
                     End If
 
                     FieldData = MyReader.ReadFields()
-                    Tiempos = FieldData(1)
+                    Read_Time = FieldData(1)
                     Try
-                        Read_Time = Tiempos
-                        ' Field 0 is not read and field 1 is the time. The Read_Data slots do not
-                        ' match Reading slots; the constructor argument order puts field n into
-                        ' Read_data(n - 2).
+                        ' Field 0 is not read and field 1 is the time; field n goes into
+                        ' Read_Data(n - 2), in the order of the Reading constructor.
                         Read_Data(0) = CSng(FieldData(2))
-                        Read_Data(5) = CSng(FieldData(3))
-                        Read_Data(4) = CSng(FieldData(4))
-                        Read_Data(1) = CSng(FieldData(5))
-                        Read_Data(6) = CSng(FieldData(6))
-                        Read_Data(7) = CSng(FieldData(7))
-                        Read_Data(2) = CSng(FieldData(8))
+                        Read_Data(1) = CSng(FieldData(3))
+                        Read_Data(2) = CSng(FieldData(4))
+                        Read_Data(3) = CSng(FieldData(5))
+                        Read_Data(4) = CSng(FieldData(6))
+                        Read_Data(5) = CSng(FieldData(7))
+                        Read_Data(6) = CSng(FieldData(8))
                         ' This is the Luz field, capped at 100.
-                        If Read_Data(2) > 100 Then
-                            Read_Data(2) = 100
+                        If Read_Data(6) > 100 Then
+                            Read_Data(6) = 100
                         End If
-                        Read_Data(8) = CSng(FieldData(9))
-                        Read_Data(3) = CSng(FieldData(10))
+                        Read_Data(7) = CSng(FieldData(9))
+                        Read_Data(8) = CSng(FieldData(10))
                         Read_Data(9) = CSng(FieldData(11))
                         Read_Data(10) = CSng(FieldData(12))
 
 
                         ' Rele and Prog are scaled by 100, so a 1 plots as 100.
-                        Readings.Add(New Reading(Read_Time, Read_Data(0), Read_Data(5), Read_Data(4), Read_Data(1), Read_Data(6), Read_Data(7), Read_Data(2), Read_Data(8), Read_Data(3), Read_Data(9) * 100, Read_Data(10) * 100))
+                        Readings.Add(New Reading(Read_Time, Read_Data(0), Read_Data(1), Read_Data(2), Read_Data(3), Read_Data(4), Read_Data(5), Read_Data(6), Read_Data(7), Read_Data(8), Read_Data(9) * 100, Read_Data(10) * 100))
 
                     Catch ex As InvalidCastException
                         If vDebugger Then MsgBox("Item " & FieldData(2) & " is invalid.  Skipping")
@@ -79,9 +76,6 @@ Public Class Dibuja_Grafico
         Dim Count_Arr As Integer = 0
         Dim ndatos As Integer = 0
         Dim contador As Integer = 0
-
-        Count_Arr = 0
-        contador = 0
 
         For i = 0 To 10
             Grafica.Series(i).Points.Clear()
