@@ -13,7 +13,6 @@ Partial Public Class MeteoWatcherIII
     'ficheros y directorios
 
     Private Sub Form_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim config As IniFile
         ' Mono raises Load again each time ShowInTaskbar recreates the window; the form loads once.
         Static Cargado As Boolean
         If Cargado Then Exit Sub
@@ -23,8 +22,6 @@ Partial Public Class MeteoWatcherIII
         bxVersion.AppendText("Version: " + version)             'muestra version de software
         bxHardware.AppendText(" ")                              'Borra modelo (lo pide al arduino y lo muestra cuando llega)
         bxFirmware.AppendText(" ")                              'Borra version de firmware (lo pide al arduino y lo muestra cuando llega)
-
-        config = New IniFile(CfgPath)                           'crea el objeto
 
         Call Cambia_controles(False)                            'Deshabilita controles
 
@@ -79,7 +76,7 @@ Partial Public Class MeteoWatcherIII
             Traza.AutoFlush = True
             Log = True
             If Log Then
-                Traza.WriteLine(DateTime.Now & ": Iniciando Meteo Watcher 3.0.6") 'almacena mensaje de inicio en el fichero
+                Traza.WriteLine(DateTime.Now & ": Iniciando Meteo Watcher " & version) 'almacena mensaje de inicio en el fichero
             End If
         Else
             chkTraza.Checked = False
@@ -192,7 +189,6 @@ Partial Public Class MeteoWatcherIII
             ' ignored without a message.
             If Updown(0) = "4" Then 'La primera version de esta utilidad es la v4.x.x
                 Dim pos, pose As Integer
-                Dim text As String
 
                 ' Fields use the same marker and SearchChar layout as the station's replies, with
                 ' Trama_Versiones(0) for firmware and Trama_Versiones(1) for software.
@@ -202,9 +198,8 @@ Partial Public Class MeteoWatcherIII
                 pos = InStr(1, Updown, Trama_Versiones(1))
                 pose = InStr(pos + 1, Updown, SearchChar)
                 versionsw = Mid(Updown, pos + 2, pose - pos - 2)
-                text = bxFirmware.Text
                 ' Versions are compared part by part as numbers, so 1.10 is newer than 1.9.
-                If (New Version(text) < New Version(versionfw)) Then
+                If (New Version(bxFirmware.Text) < New Version(versionfw)) Then
                     If Log Then
                         Traza.WriteLine(DateTime.Now & ": Existe nueva versión de Firmware")
                     End If
