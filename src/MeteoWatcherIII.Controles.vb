@@ -217,7 +217,7 @@ Partial Public Class MeteoWatcherIII
 
         ports = SerialPort.GetPortNames
 
-        For i = 0 To (ports.Length - 1) Step 1
+        For i = 0 To ports.Length - 1
             sPuerto = ports(i)
             ' String.Compare with no options is case-sensitive, so only the exact form "COM" plus
             ' the number matches.
